@@ -1,0 +1,51 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnJKBack2 As System.Windows.Forms.Button
+    Friend WithEvents btnClearJoken2 As System.Windows.Forms.Button
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents MenuTRebuildDB As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuHSystemInfo As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+    Friend WithEvents rtxtKaniHyouji As RichTextBoxExLib.clsRichTextBoxEx
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents chkJKNendo2011 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJKNendo2010 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJKNendo2009 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJKNendo2008 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJKNendo2007 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJKNendo2006 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJKNendo2000 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJKNendo2001 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJKNendo2002 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJKNendo2003 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJKNendo2004 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJKNendo2005 As System.Windows.Forms.CheckBox
+    Friend WithEvents btnJKNendoExec As System.Windows.Forms.Button
+    Friend WithEvents btnJKNendoAllOff As System.Windows.Forms.Button
+    Friend WithEvents btnJKKousyuExec As System.Windows.Forms.Button
+    Friend WithEvents btnJKKousyuAllOff As System.Windows.Forms.Button
+    Friend WithEvents chkJKKousyuKouritu As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJKKousyuCenter As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJKKousyuSiritu As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJKKousyuKokuritu As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents conMenuResult_AllCheckOn As System.Windows.Forms.MenuItem
+    Friend WithEvents conMenuResult_AllCheckOff As System.Windows.Forms.MenuItem
+    Friend WithEvents conMenuTray_AllCheckOn As System.Windows.Forms.MenuItem
+    Friend WithEvents conMenuTray_AllCheckOff As System.Windows.Forms.MenuItem
+    Friend WithEvents btnGoHelp As System.Windows.Forms.Button
+    Friend WithEvents ContextMenu_KaniHyouji As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents conMenuKaniHyouji_Cut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents conMenuKaniHyouji_Copy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents conMenuKaniHyouji_Paste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents conMenuKaniHyouji_Delete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents conMenuKaniHyouji_SelectAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents conMenuKaniHyouji_Undo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents chkJKNendo2012 As System.Windows.Forms.CheckBox
+    Friend WithEvents MenuHSoftwareRegist As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuTResultExp As System.Windows.Forms.MenuItem
+End Class

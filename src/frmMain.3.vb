@@ -1,0 +1,10 @@
+Option Strict Off
+Option Explicit On 
+
+Partial Public Class frmMain
+	Inherits System.Windows.Forms.Form
+#Region " Windows フォーム デザイナで生成されたコード "
+
+#End Region
+
+End Class

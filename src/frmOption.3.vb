@@ -1,0 +1,4 @@
+Partial Public Class frmOption
+    Inherits System.Windows.Forms.Form
+
+End Class
