@@ -18,7 +18,7 @@ Partial Public Class frmMain
 
 #Region "メニュー押下時イベント"
 
-    Private Sub MenuEEditPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEEditPDF.Click
+    Private Sub MenuEEditPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEEditPDF.Click, btnDispPDF.Click
         'PDFデータ編集
         Dim iCount As Integer
 
@@ -34,7 +34,7 @@ Partial Public Class frmMain
         End Select
     End Sub
 
-    Private Sub MenuEEditText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEEditText.Click
+    Private Sub MenuEEditText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEEditText.Click, btnDispText.Click
         'テキスト編集
         Dim iCount As Integer
 
@@ -48,7 +48,7 @@ Partial Public Class frmMain
         End Select
     End Sub
 
-    Private Sub MenuEEditDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEEditDoc.Click
+    Private Sub MenuEEditDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEEditDoc.Click, btnDispWpAppAll.Click
         'Wordデータ編集
         Dim iCount As Integer
 
@@ -59,6 +59,28 @@ Partial Public Class frmMain
             Case 1
                 iCount = GetRecordsCount(Me.dgWel)
                 If iCount > 0 Then DispWpFile(True, Me.dgWel, False, False)
+        End Select
+    End Sub
+
+    Private Sub btnDispWpApp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDispWpApp.Click, btnDispWpAppAns.Click
+        'ワープロ表示（単問・解答）
+        Dim bJumpAns As Boolean = (sender Is btnDispWpAppAns)
+
+        Select Case Me.pv_iActiveGrid
+            Case 0
+                If GetRecordsCount(Me.dgResult) > 0 Then DispWpFile(False, Me.dgResult, False, bJumpAns)
+            Case 1
+                If GetRecordsCount(Me.dgWel) > 0 Then DispWpFile(False, Me.dgWel, False, bJumpAns)
+        End Select
+    End Sub
+
+    Private Sub btnDispInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDispInfo.Click
+        'ファイル情報表示
+        Select Case Me.pv_iActiveGrid
+            Case 0
+                If GetRecordsCount(Me.dgResult) > 0 Then DispFileInfo(Me.dgResult, False)
+            Case 1
+                If GetRecordsCount(Me.dgWel) > 0 Then DispFileInfo(Me.dgWel, False)
         End Select
     End Sub
 

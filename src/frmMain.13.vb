@@ -697,4 +697,51 @@ Partial Public Class frmMain
 
         pv_iActiveGrid = 0
     End Sub
+    Private Sub SetDataGrid2()
+        'テストトレイ用データグリッド
+        Dim giColumnWid As Integer() = {35, 35, 35, 35, 35, 50, 50, 80, 90, 80, 35, 100, 100, 100, 100, 100, _
+                                                100, 100, 100, 50, 50, 100, 60, 0, 0, 0, 0}
+        Dim ds As New DataSet("データセット２")
+        Dim dt As DataTable
+        Dim i As Integer
+        With dgWel
+            .CaptionVisible = False
+            .RowHeadersVisible = False
+        End With
+        Dim myDataGridTableStyle As New DataGridTableStyle()
+        myDataGridTableStyle.MappingName = "t_Wel"
+        myDataGridTableStyle.SelectionBackColor = Drawing.Color.RoyalBlue
+        myDataGridTableStyle.SelectionForeColor = Drawing.Color.White
+        myDataGridTableStyle.AllowSorting = False
+        Dim myDataGridColumnStyle(UBound(pb_sMappingNameTbl1)) As DataGridColumnStyle
+        For i = LBound(myDataGridColumnStyle) To UBound(myDataGridColumnStyle)
+            If i = 0 Then
+                myDataGridColumnStyle(i) = New DataGridBoolColumn()
+                myDataGridColumnStyle(i).Width = TextRenderer.MeasureText(pb_sMappingNameTbl1(i), dgWel.Font).Width + 2
+            Else
+                myDataGridColumnStyle(i) = New DataGridTextBoxColumn()
+                myDataGridColumnStyle(i).Width = giColumnWid(i)
+                myDataGridColumnStyle(i).ReadOnly = True
+            End If
+            If i = 1 Or i = 2 Or i = 3 Or i = 4 Then
+                myDataGridColumnStyle(i).Alignment = HorizontalAlignment.Center
+            End If
+            myDataGridColumnStyle(i).MappingName = pb_sMappingNameTbl1(i)
+            myDataGridColumnStyle(i).HeaderText = pb_sMappingNameTbl1(i)
+            myDataGridColumnStyle(i).NullText = " "
+            myDataGridTableStyle.GridColumnStyles.Add(myDataGridColumnStyle(i))
+        Next
+        dgWel.TableStyles.Add(myDataGridTableStyle)
+
+        '空のトレイ（btnClearAll と同じ構成）
+        dt = ds.Tables.Add("t_Wel")
+        For i = LBound(pb_sMappingNameTbl1) To UBound(pb_sMappingNameTbl1) Step 1
+            If i = 0 Then
+                dt.Columns.Add(pb_sMappingNameTbl1(i), Type.GetType("System.Boolean"))
+            Else
+                dt.Columns.Add(pb_sMappingNameTbl1(i), Type.GetType("System.String"))
+            End If
+        Next i
+        dgWel.SetDataBinding(ds, "t_Wel")
+    End Sub
 End Class

@@ -7,6 +7,53 @@ Partial Public Class frmMain
 
     Private m_bFlag As Boolean
 
+    ''' <summary>
+    ''' Opens the word-processor file of the grid's current row; see DispWpFileWithLine.
+    ''' </summary>
+    Private Function DispWpFile(ByVal bAll As Boolean, ByRef DataGrid As DataGridExLib.clsDataGridEx, ByVal bExistCheck As Boolean, ByVal bJumpAns As Boolean) As Boolean
+        Return DispWpFileWithLine(bAll, DataGrid, GetSelectedLine_dbResult(DataGrid), bExistCheck, bJumpAns)
+    End Function
+
+    ''' <summary>
+    ''' Opens the word-processor file of row iRow. From 2004 each question has its own file:
+    ''' one question opens it (DispWpFile_A), all questions gather the exam's files (DispWpFile_C).
+    ''' Before 2004 one file holds the whole exam: one question is cut from it (DispWpFile_B),
+    ''' all questions open it (DispWpFile_A). In check mode only the files are looked for.
+    ''' </summary>
+    Private Function DispWpFileWithLine(ByVal bAll As Boolean, ByRef DataGrid As DataGridExLib.clsDataGridEx, ByVal iRow As Integer, ByVal bExistCheck As Boolean, Optional ByVal bJumpAns As Boolean = False) As Boolean
+        Dim sDaimonNo As String
+        Dim iYear As Integer
+        Dim sInfo As String
+
+        DispWpFileWithLine = False
+        Try
+            sDaimonNo = GetStringFromDataGrid(DataGrid, iRow, 22)
+            iYear = GetYearByFileName(sDaimonNo)
+            If iYear < 2000 Then Exit Function
+            If strctMySubject.sDataDir(iYear - 2000) = "" Then Exit Function
+            '年度 大学 日程 学部学科
+            sInfo = GetStringFromDataGrid(DataGrid, iRow, 4) & "年度　" & GetStringFromDataGrid(DataGrid, iRow, 7) & "　" & _
+                    GetStringFromDataGrid(DataGrid, iRow, 9) & "　" & GetStringFromDataGrid(DataGrid, iRow, 8) & vbCrLf
+            If 2004 <= iYear Then
+                If bAll Then
+                    DispWpFileWithLine = DispWpFile_C(sDaimonNo, iYear, sInfo, bExistCheck)
+                Else
+                    DispWpFileWithLine = DispWpFile_A(sDaimonNo, iYear, bExistCheck, bJumpAns)
+                End If
+            Else
+                If bAll Then
+                    DispWpFileWithLine = DispWpFile_A(sDaimonNo, iYear, bExistCheck, bJumpAns)
+                Else
+                    DispWpFileWithLine = DispWpFile_B(sDaimonNo, iYear, CInt(GetStringFromDataGrid(DataGrid, iRow, 10)), sInfo, bExistCheck, bJumpAns)
+                End If
+            End If
+        Catch ex As Exception
+            If Not bExistCheck Then
+                MessageBox.Show("(DispWpFile)エラー番号：" & Err.Number & vbCrLf & Err.Description, "エラー")
+            End If
+        End Try
+    End Function
+
     '==================================================================================================
     '　機能      ：ワープロファイルを表示する
     '==================================================================================================

@@ -73,6 +73,74 @@ Partial Public Class frmMain
         Return ret
 
     End Function
+    ''' <summary>
+    ''' Opens the sKind file (PDF) of the current row: the year's data dir + \sKind\ + first 4
+    ''' characters + \ + code + .sKind. In check mode it only reports whether the file exists.
+    ''' </summary>
+    Private Function DispFile(ByVal sKind As String, ByRef DataGrid As clsDataGridEx, Optional ByVal bExistCheck As Boolean = False) As Boolean
+        Dim ret As Boolean = True
+        Try
+            Dim nowrow As Integer
+            Dim strFileName, strFilePath As String
+
+            nowrow = GetSelectedLine_dbResult(DataGrid)
+            strFileName = GetStringFromDataGrid(DataGrid, nowrow, 22)
+            strFilePath = strctMySubject.sDataDir(GetYearByFileName(strFileName) - 2000)
+            strFilePath = strFilePath & "\" & sKind & "\" & strFileName.Substring(0, 4) & "\" & strFileName & "." & sKind
+
+            If Not File.Exists(strFilePath) Then
+                If bExistCheck Then Return False
+                System.Windows.Forms.MessageBox.Show("指定されたファイルが存在しません。" _
+                        & vbCrLf & "ファイル名：" & strFilePath, _
+                "エラー", System.Windows.Forms.MessageBoxButtons.OK, _
+                System.Windows.Forms.MessageBoxIcon.Exclamation)
+            ElseIf Not bExistCheck Then
+                Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
+                Call System.Diagnostics.Process.Start(strFilePath)
+            End If
+        Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show("(DispFile)エラー番号：" & Err.Number & vbCrLf & _
+            Err.Description, "エラー")
+        End Try
+        Me.Cursor = System.Windows.Forms.Cursors.Default
+
+        Return ret
+
+    End Function
+
+    ''' <summary>
+    ''' Plays the sound file of the current row (the year's data dir + \voice\ + first 4
+    ''' characters + \ + code + .WAV). In check mode it only reports whether the file exists.
+    ''' </summary>
+    Private Function OpenFileSound(ByRef DataGrid As clsDataGridEx, ByVal bPlay As Boolean) As Boolean
+        Try
+            Dim strFileName, strFilePath As String
+
+            strFileName = GetStringFromDataGrid(DataGrid, GetSelectedLine_dbResult(DataGrid), 22)
+            strFilePath = strctMySubject.sDataDir(GetYearByFileName(strFileName) - 2000)
+            strFilePath = strFilePath & "\voice\" & strFileName.Substring(0, 4) & "\" & strFileName & ".WAV"
+
+            If Not File.Exists(strFilePath) Then
+                If bPlay Then
+                    System.Windows.Forms.MessageBox.Show("指定されたファイルが存在しません。" _
+                            & vbCrLf & "ファイル名：" & strFilePath, _
+                    "エラー", System.Windows.Forms.MessageBoxButtons.OK, _
+                    System.Windows.Forms.MessageBoxIcon.Exclamation)
+                End If
+                Return False
+            End If
+            If bPlay Then
+                Dim cSound As New clsSound
+                cSound.PlaySoundFile(strFilePath)
+            End If
+            Return True
+        Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show("(OpenFileSound)エラー番号：" & Err.Number & vbCrLf & _
+            Err.Description, "エラー")
+        End Try
+        Return False
+    End Function
+
     Private Function DispFileInfo(ByRef DataGrid As clsDataGridEx, Optional ByVal bExistCheck As Boolean = False) As Boolean
         Dim ret As Boolean = True
         Try

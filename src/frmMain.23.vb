@@ -145,7 +145,7 @@ Partial Public Class frmMain
         ' サウンド再生
         Call PlaySound("Type.wav")
         ' An empty list does nothing, so DispFile is never called without a row.
-        If GetMaxRow(dgResult) > 0 Then
+        If GetRecordsCount(dgResult) > 0 Then
             Call DispFile("PDF", dgResult, False)
         End If
     End Sub
@@ -153,7 +153,7 @@ Partial Public Class frmMain
     Private Sub conMenuResult_Text_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenuResult_Text.Click
         ' サウンド再生
         Call PlaySound("Type.wav")
-        If GetMaxRow(dgResult) > 0 Then
+        If GetRecordsCount(dgResult) > 0 Then
             Call DispTxtFile(dgResult, False)
         End If
     End Sub
@@ -162,7 +162,7 @@ Partial Public Class frmMain
     Private Sub conMenuResult_WpTan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenuResult_WpTan.Click
         ' サウンド再生
         Call PlaySound("Type.wav")
-        If GetMaxRow(dgResult) > 0 Then
+        If GetRecordsCount(dgResult) > 0 Then
             Call DispWpFile(False, dgResult, False, False)
         End If
     End Sub
@@ -170,7 +170,7 @@ Partial Public Class frmMain
     Private Sub conMenuResult_WpAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenuResult_WpAll.Click
         ' サウンド再生
         Call PlaySound("Type.wav")
-        If GetMaxRow(dgResult) > 0 Then
+        If GetRecordsCount(dgResult) > 0 Then
             Call DispWpFile(True, dgResult, False, False)
         End If
     End Sub
@@ -182,7 +182,7 @@ Partial Public Class frmMain
     Private Sub conMenuTray_PDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenuTray_PDF.Click
         ' サウンド再生
         Call PlaySound("Type.wav")
-        If GetMaxRow(dgWel) > 0 Then
+        If GetRecordsCount(dgWel) > 0 Then
             Call DispFile("PDF", dgWel, False)
         End If
     End Sub
@@ -190,7 +190,7 @@ Partial Public Class frmMain
     Private Sub conMenuTray_Text_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenuTray_Text.Click
         ' サウンド再生
         Call PlaySound("Type.wav")
-        If GetMaxRow(dgWel) > 0 Then
+        If GetRecordsCount(dgWel) > 0 Then
             Call DispTxtFile(dgWel, False)
         End If
     End Sub
@@ -198,7 +198,7 @@ Partial Public Class frmMain
     Private Sub conMenuTray_WpTan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenuTray_WpTan.Click
         ' サウンド再生
         Call PlaySound("Type.wav")
-        If GetMaxRow(dgWel) > 0 Then
+        If GetRecordsCount(dgWel) > 0 Then
             Call DispWpFile(False, dgWel, False, False)
         End If
     End Sub
@@ -207,7 +207,7 @@ Partial Public Class frmMain
         ' サウンド再生
         Call PlaySound("Type.wav")
 
-        If GetMaxRow(dgWel) > 0 Then
+        If GetRecordsCount(dgWel) > 0 Then
             Call DispWpFile(True, dgWel, False, False)
         End If
     End Sub

@@ -306,6 +306,12 @@ Partial Public Class frmMain
         End Try
 
     End Function
+    ''' <summary>
+    ''' Returns the current row of the grid.
+    ''' </summary>
+    Public Function GetSelectedLine_dbResult(ByRef grdData As DataGridExLib.clsDataGridEx) As Integer
+        Return grdData.CurrentCell.RowNumber
+    End Function
 #Region "イベントハンドラー"
     Private Sub frmMain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Set before any early exit so other forms see the shutdown even when nothing is saved.

@@ -591,7 +591,7 @@ Partial Public Class frmMain
     End Sub
 
     '---- [読み込み音声] クリック ----
-    Private Sub MenuEOpenSound_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEOpenSound.Click
+    Private Sub MenuEOpenSound_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEOpenSound.Click, btnListenSound.Click
         '音声ファイルの読み込み
         Select Case pv_iActiveGrid
             ' 0 selects the result grid and 1 selects dgWel. Any other value, or an empty grid,

@@ -668,6 +668,15 @@ Public Class frmMakeTestWiz
     End Sub
 #End Region
 
+    Private Sub lboxSelectFormat_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+        '' 左ボタンが押された時、ドラグ開始位置を記録する
+        If e.Button = MouseButtons.Left Then
+            mouseDownPoint = New Point(e.X, e.Y)
+        Else
+            mouseDownPoint = Point.Empty
+        End If
+    End Sub
+
 #Region "ListBox : MouseUP 処理"
 
     Private Sub lboxSelectFormat_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lboxSelectFormat.MouseUp

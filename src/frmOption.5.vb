@@ -514,6 +514,15 @@ Partial Public Class frmOption
 
     End Sub
 
+    Private Sub lboxSelectFormat_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles lboxSelectFormat.MouseDown
+        '' 左ボタンが押された時、ドラグ開始位置を記録する
+        If e.Button = MouseButtons.Left Then
+            mouseDownPoint = New Point(e.X, e.Y)
+        Else
+            mouseDownPoint = Point.Empty
+        End If
+    End Sub
+
     Private Sub lboxSelectFormat_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles lboxSelectFormat.MouseUp
         Call Console.WriteLine("lboxSelectFormat.MouseUp")
 

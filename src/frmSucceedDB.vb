@@ -183,10 +183,10 @@ Public Class frmSucceedDB
 			'   ユニット法の場合
 			'   Xam2005 - 2_Master.mdb
 			'   Xam2005 - 2_Update.mdb
-			sClone = Left(pb_sIndexFilePath, pb_sIndexFilePath.Length - 4) & _
+			sClone = Strings.Left(pb_sIndexFilePath, pb_sIndexFilePath.Length - 4) & _
 			 "_Master.mdb"
 
-			sRenamed = Left(pb_sIndexFilePath, pb_sIndexFilePath.Length - 4) & _
+			sRenamed = Strings.Left(pb_sIndexFilePath, pb_sIndexFilePath.Length - 4) & _
 			 "_Update.mdb"
 
 			clsConn_NewDB2.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;" & _

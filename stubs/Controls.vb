@@ -1,0 +1,53 @@
+' Stand-in for the maker's control libraries DataGridExLib, SearchTreeLib and RichTextBoxExLib,
+' which can't be had: plain Windows Forms controls with the members the program calls.
+Namespace Global.DataGridExLib
+    Public Class clsDataGridEx
+        Inherits System.Windows.Forms.DataGrid
+    End Class
+End Namespace
+
+Namespace Global.SearchTreeLib
+    Public Class SearchTree
+        Inherits System.Windows.Forms.DataGrid
+
+        Public Property HScrollBarVisible() As Boolean
+            Get
+                Return HorizScrollBar.Visible
+            End Get
+            Set(ByVal value As Boolean)
+                HorizScrollBar.Visible = value
+            End Set
+        End Property
+
+        Public ReadOnly Property HScrollBarHeight() As Integer
+            Get
+                Return HorizScrollBar.Height
+            End Get
+        End Property
+    End Class
+End Namespace
+
+Namespace Global.RichTextBoxExLib
+    Public Class clsRichTextBoxEx
+        Inherits System.Windows.Forms.RichTextBox
+
+        Public Property Keyword As String = ""
+        Public Property AgreementWord As Boolean
+
+        ' Highlights every occurrence of Keyword; an empty Keyword clears the highlight.
+        Public Sub ShowKeyword()
+            Dim iStart As Integer = SelectionStart
+            SelectAll()
+            SelectionBackColor = BackColor
+            If Keyword <> "" Then
+                Dim i As Integer = Text.IndexOf(Keyword, StringComparison.OrdinalIgnoreCase)
+                While i >= 0
+                    [Select](i, Keyword.Length)
+                    SelectionBackColor = Drawing.Color.Yellow
+                    i = Text.IndexOf(Keyword, i + Keyword.Length, StringComparison.OrdinalIgnoreCase)
+                End While
+            End If
+            [Select](iStart, 0)
+        End Sub
+    End Class
+End Namespace
