@@ -115,6 +115,12 @@ CREATE TABLE WebUpdateLog (      -- column ORDER matters (9 positional values)
   Release  INT                   -- unknown: number or Yes/No
 );
 
+-- Labels of the Yes/No columns DocExistCode (編集) and AnsExistCode (解答)
+INSERT INTO ExistIndex VALUES (1, '○');
+INSERT INTO ExistIndex VALUES (0, '×');
+INSERT INTO ExistIndex_1 VALUES (1, '○');
+INSERT INTO ExistIndex_1 VALUES (0, '×');
+
 -- ===== Saved queries (Access QueryDefs): name → the FROM clause that stands for it =====
 CREATE TABLE JetSavedQuery (Name TEXT(64) NOT NULL PRIMARY KEY, FromSql MEMO NOT NULL);
 INSERT INTO JetSavedQuery VALUES ('検索結果表示用クエリ', '((((((((((((((((MainIndex

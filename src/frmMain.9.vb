@@ -290,7 +290,8 @@ Partial Public Class frmMain
                 CopyMDB_UpdateLog(200, True)
                 'ユーザーDBへマスターの一部を複写
                 CopyMDB_MasterToUser(True)
-                pv_frmStartUp.Show()
+                ' Load closes the splash as soon as a 2012 data folder is set.
+                If pv_frmStartUp IsNot Nothing Then pv_frmStartUp.Show()
                 Application.DoEvents()
                 If strctMySubject.sUserLevel.ToLower = "admin" Then
                     ' The auto update is skipped when the form's Tag contains "noupdate" in any

@@ -315,9 +315,9 @@ Partial Friend Module mdlCommon
 
                 'カウントアッププログレスバー
                 If bViewProgress Then
-                    ' A master result with no rows gives a maximum of -1, and the loop below does
+                    ' A master result with no rows gives a maximum of 0, and the loop below does
                     ' not run.
-                    prog.SetMaximum = ds.Tables(DT_MAININDEX).Rows.Count - 1
+                    prog.SetMaximum = Math.Max(0, ds.Tables(DT_MAININDEX).Rows.Count - 1)
                 End If
 
                 With ds.Tables(DT_MAININDEX)

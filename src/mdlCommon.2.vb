@@ -328,7 +328,8 @@ Partial Module mdlCommon
             End If
 
 
-            pb_sSQLstringWhere = pb_sSQLstringWhere & ")"
+            ' With no year selected the list matches no year, so the result is empty.
+            pb_sSQLstringWhere = pb_sSQLstringWhere & IIf(selectFlag, "", " MainIndex.NendoCode = 0 ") & ")"
         Else
             ' With every year selected there is no year filter, but this condition keeps WHERE
             ' non-empty, so every later MakeJoken* call joins its condition with AND.

@@ -3,6 +3,17 @@
 Namespace Global.DataGridExLib
     Public Class clsDataGridEx
         Inherits System.Windows.Forms.DataGrid
+        Private oLastSource As Object
+        Private sLastMember As String = ""
+
+        ' Mono's DataGrid raises DataSourceChanged whenever its BindingContext changes, even with
+        ' no data source; the control raises it only when the source or member really changes.
+        Protected Overrides Sub OnDataSourceChanged(ByVal e As EventArgs)
+            If DataSource Is oLastSource AndAlso DataMember = sLastMember Then Return
+            oLastSource = DataSource
+            sLastMember = DataMember
+            MyBase.OnDataSourceChanged(e)
+        End Sub
     End Class
 End Namespace
 

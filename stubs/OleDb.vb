@@ -51,7 +51,9 @@ Namespace Global.System.Data.OleDb
         Public Sub Open()
             If Db IsNot Nothing Then Throw New InvalidOperationException("接続は既に開いています。")
             Dim m As Match = Regex.Match(ConnectionString, "Data Source\s*=\s*([^;]*)", RegexOptions.IgnoreCase)
-            If Not m.Success Then Throw New ArgumentException("Data Source がありません: " & ConnectionString)
+            ' Jet answers a connection string without a database file with an authentication
+            ' failure, which the program's callers test for and pass over.
+            If Not m.Success OrElse m.Groups(1).Value.Trim() = "" Then Throw New InvalidOperationException("No error message available, result code: DB_SEC_E_AUTH_FAILED(0x80040E4D).")
             If Not bRegistered Then
                 SqliteFunction.RegisterFunction(GetType(JetLeft))
                 SqliteFunction.RegisterFunction(GetType(JetRight))
