@@ -545,8 +545,7 @@ Partial Friend Module mdlCommon
                     ' day.
                     sSQL = sSQL & "#" & Format(.Rows(i).Item("UpdDate"), FORMAT_DATETIME) & "#,"
 
-                    ' Text is passed to Trim without the "" & guard used on the other columns.
-                    sSQL = sSQL & "'" & Replace(Trim(.Rows(i).Item("Text")), "'", "''", 1, -1, CompareMethod.Text) & "',"
+                    sSQL = sSQL & "'" & Replace(Trim("" & .Rows(i).Item("Text")), "'", "''", 1, -1, CompareMethod.Text) & "',"
 
                     sSQL = sSQL & _
                         .Rows(i).Item("Priority") & ","

@@ -177,7 +177,7 @@ Namespace Global.System.Data.OleDb
                         While r.Read()
                             Dim row As DataRow = dt.NewRow()
                             For i As Integer = 0 To r.FieldCount - 1
-                                Dim v As Object = If(bDate(i), r.GetString(i), r.GetValue(i))
+                                Dim v As Object = If(r.IsDBNull(i), DBNull.Value, If(bDate(i), r.GetString(i), r.GetValue(i)))
                                 If bDate(i) AndAlso Not r.IsDBNull(i) Then v = JetSql.ParseDate(CStr(v))
                                 row(cols(i)) = If(v, DBNull.Value)
                             Next
