@@ -511,7 +511,7 @@ Partial Friend Module mdlCommon
 
             'カウントアッププログレスバー
             If bViewProgress Then
-                prog.SetMaximum = ds.Tables("WebUpdateLog").Rows.Count - 1
+                prog.SetMaximum = Math.Max(0, ds.Tables("WebUpdateLog").Rows.Count - 1)
             End If
 
             conn.Open()
