@@ -511,7 +511,7 @@ Partial Friend Module mdlCommon
 
             'カウントアッププログレスバー
             If bViewProgress Then
-                prog.SetMaximum = ds.Tables("WebUpdateLog").Rows.Count - 1
+                prog.SetMaximum = Math.Max(0, ds.Tables("WebUpdateLog").Rows.Count - 1)
             End If
 
             conn.Open()
@@ -545,8 +545,7 @@ Partial Friend Module mdlCommon
                     ' day.
                     sSQL = sSQL & "#" & Format(.Rows(i).Item("UpdDate"), FORMAT_DATETIME) & "#,"
 
-                    ' Text is passed to Trim without the "" & guard used on the other columns.
-                    sSQL = sSQL & "'" & Replace(Trim(.Rows(i).Item("Text")), "'", "''", 1, -1, CompareMethod.Text) & "',"
+                    sSQL = sSQL & "'" & Replace(Trim("" & .Rows(i).Item("Text")), "'", "''", 1, -1, CompareMethod.Text) & "',"
 
                     sSQL = sSQL & _
                         .Rows(i).Item("Priority") & ","
