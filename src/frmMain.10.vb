@@ -385,6 +385,7 @@ Partial Public Class frmMain
                         ' The update file name is passed inside square brackets. The automatic
                         ' path adds "silent" in front.
                         System.Diagnostics.Process.Start(sStartPath, "[" & strctMySubject.sUpdateFile & "]")
+                        RecordWebUpdateTime()
                         Close()
                     Catch ex As Exception
                         MessageBox.Show("Webアップデートプログラムが見つかりません", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -469,6 +470,7 @@ Partial Public Class frmMain
                     ' "silent" before the bracketed update file is the only difference from the
                     ' argument the manual update menu passes.
                     System.Diagnostics.Process.Start(sStartPath, "silent[" & strctMySubject.sUpdateFile & "]")
+                    RecordWebUpdateTime()
                     Close()
                     AutoWebUpdate = True
                 Catch ex As Exception
