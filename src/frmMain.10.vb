@@ -413,9 +413,9 @@ Partial Public Class frmMain
             ' path returns False.
             If IsWebUpdateExecute(strctMySubject.iUpdateMode) Then
                 If IsUserRegistDone() = False Then
-                    ' The startup form is closed before any dialog shows. It is cleared on this
-                    ' unregistered path only, so afterwards pv_frmStartUp is Nothing.
-                    Me.pv_frmStartUp.Close()
+                    ' The startup form, if Load has not closed it already, is closed before any
+                    ' dialog shows.
+                    If Me.pv_frmStartUp IsNot Nothing Then Me.pv_frmStartUp.Close()
                     Me.pv_frmStartUp = Nothing
                     ' When pb_nWebUpdateInfo is positive, an unregistered user can still update
                     ' unless they choose to register, which ends the method without updating.
