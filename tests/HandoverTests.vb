@@ -1,0 +1,52 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+
+' J16 and J18: web update timing and the help menu's PDF manual, through the program's own code.
+' The rebuild, question install and system information (J17, J19) open with a confirmation
+' MessageBox, so they are tried in the running program only.
+Public Class HandoverTests
+
+    ' J16: once the handover has recorded its time, the next start waits for the mode's interval.
+    <Fact>
+    Public Sub WebUpdateIsDueOnlyAfterTheModesInterval()
+        Set_SubjectCode()
+        SetRegValue("WebUpdateTime", "")
+        Assert.True(IsWebUpdateExecute(1))
+        RecordWebUpdateTime()
+        Assert.False(IsWebUpdateExecute(0))
+        Assert.False(IsWebUpdateExecute(1))
+        SetRegValue("WebUpdateTime", Format(Now.AddDays(-8), FORMAT_DATETIME))
+        Assert.True(IsWebUpdateExecute(1))
+        Assert.False(IsWebUpdateExecute(2))
+        ' Mode 3 is the alert's "don't care" choice: never due.
+        Assert.False(IsWebUpdateExecute(3))
+        SetRegValue("WebUpdateTime", "")
+    End Sub
+
+    ' J18: the PDF manual opened is the newest one that exists. Under Mono only an executable
+    ' file can be opened, so the manuals here are scripts that log their own name.
+    <Fact>
+    Public Sub PdfManualOpensTheNewestThatExists()
+        Dim sLog As String = IO.Path.GetTempFileName()
+        Dim files() As String = {"ManualXam10.pdf", "ManualXam08.pdf"}.Select(Function(s) IO.Path.Combine(Application.StartupPath, s)).ToArray()
+        Try
+            For Each f As String In files
+                IO.File.WriteAllText(f, "#!/bin/sh" & vbLf & "basename ""$0"" >> '" & sLog & "'" & vbLf)
+                Process.Start("chmod", "+x """ & f & """").WaitForExit()
+            Next
+            Using frm As New frmMain
+                GetType(frmMain).GetMethod("MenuHPDFManual_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {Nothing, EventArgs.Empty})
+            End Using
+            Dim t As DateTime = Now.AddSeconds(10)
+            While IO.File.ReadAllText(sLog) = "" AndAlso Now < t
+                Threading.Thread.Sleep(100)
+            End While
+            Assert.Equal("ManualXam10.pdf" & vbLf, IO.File.ReadAllText(sLog))
+        Finally
+            For Each f As String In files
+                IO.File.Delete(f)
+            Next
+            IO.File.Delete(sLog)
+        End Try
+    End Sub
+End Class
