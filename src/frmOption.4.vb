@@ -235,7 +235,7 @@ Partial Public Class frmOption
 
         ' At least one search year must be ticked. This check runs for every user level.
         If chk2012.Checked = False And chk2011.Checked = False And chk2010.Checked = False And chk2009.Checked = False And chk2008.Checked = False And chk2007.Checked = False And chk2006.Checked = False And chk2005.Checked = False And chk2004.Checked = False And chk2003.Checked = False And chk2002.Checked = False And chk2001.Checked = False And chk2000.Checked = False Then
-            TabControl1.SelectedIndex = 1
+            TabControl1.SelectedIndex = 3
             MsgBox("検索対象とする年度が選択されていません。" & vbCrLf & "いずれかの年度にチェックを入れてください。", MsgBoxStyle.Exclamation, "エラー")
             Exit Sub
         End If
@@ -251,50 +251,50 @@ Partial Public Class frmOption
         End If
 
         'データフォルダと検索対象年度の設定不整合
-        If (Trim(txtDir2012.Text).ToLower <> strctMySubject.sDataDir(12) And chk2012.Checked = False) Or (Trim(txtDir2011.Text).ToLower <> strctMySubject.sDataDir(11) And chk2011.Checked = False) Or (Trim(txtDir2010.Text).ToLower <> strctMySubject.sDataDir(10) And chk2010.Checked = False) Or (Trim(txtDir2009.Text).ToLower <> strctMySubject.sDataDir(9) And chk2009.Checked = False) Or (Trim(txtDir2008.Text).ToLower <> strctMySubject.sDataDir(8) And chk2008.Checked = False) Or (Trim(txtDir2007.Text).ToLower <> strctMySubject.sDataDir(7) And chk2007.Checked = False) Or (Trim(txtDir2006.Text).ToLower <> strctMySubject.sDataDir(6) And chk2006.Checked = False) Or (Trim(txtDir2005.Text).ToLower <> strctMySubject.sDataDir(5) And chk2005.Checked = False) Or (Trim(txtDir2004.Text).ToLower <> strctMySubject.sDataDir(4) And chk2004.Checked = False) Or (Trim(txtDir2003.Text).ToLower <> strctMySubject.sDataDir(3) And chk2003.Checked = False) Or (Trim(txtDir2002.Text).ToLower <> strctMySubject.sDataDir(2) And chk2002.Checked = False) Or (Trim(txtDir2001.Text).ToLower <> strctMySubject.sDataDir(1) And chk2001.Checked = False) Or (Trim(txtDir2000.Text).ToLower <> strctMySubject.sDataDir(0) And chk2000.Checked = False) Then
-            TabControl1.SelectedIndex = 1
+        If (Trim(txtDir2012.Text) <> strctMySubject.sDataDir(12) And chk2012.Checked = False) Or (Trim(txtDir2011.Text) <> strctMySubject.sDataDir(11) And chk2011.Checked = False) Or (Trim(txtDir2010.Text) <> strctMySubject.sDataDir(10) And chk2010.Checked = False) Or (Trim(txtDir2009.Text) <> strctMySubject.sDataDir(9) And chk2009.Checked = False) Or (Trim(txtDir2008.Text) <> strctMySubject.sDataDir(8) And chk2008.Checked = False) Or (Trim(txtDir2007.Text) <> strctMySubject.sDataDir(7) And chk2007.Checked = False) Or (Trim(txtDir2006.Text) <> strctMySubject.sDataDir(6) And chk2006.Checked = False) Or (Trim(txtDir2005.Text) <> strctMySubject.sDataDir(5) And chk2005.Checked = False) Or (Trim(txtDir2004.Text) <> strctMySubject.sDataDir(4) And chk2004.Checked = False) Or (Trim(txtDir2003.Text) <> strctMySubject.sDataDir(3) And chk2003.Checked = False) Or (Trim(txtDir2002.Text) <> strctMySubject.sDataDir(2) And chk2002.Checked = False) Or (Trim(txtDir2001.Text) <> strctMySubject.sDataDir(1) And chk2001.Checked = False) Or (Trim(txtDir2000.Text) <> strctMySubject.sDataDir(0) And chk2000.Checked = False) Then
+            TabControl1.SelectedIndex = 3
             ' Answering No saves the year ticks exactly as they are.
             If MsgBoxResult.Yes = MsgBox("データフォルダと検索対象年度の設定の同期をとりますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "確認") Then
                 ' Only years whose folder changed are synced. The year is ticked if the new folder
                 ' is non-empty and unticked if it was cleared. Years with an unchanged folder keep
                 ' their tick.
-                If Trim(txtDir2012.Text).ToLower <> strctMySubject.sDataDir(12) Then
+                If Trim(txtDir2012.Text) <> strctMySubject.sDataDir(12) Then
                     chk2012.Checked = (Trim(txtDir2012.Text) <> "")
                 End If
-                If Trim(txtDir2011.Text).ToLower <> strctMySubject.sDataDir(11) Then
+                If Trim(txtDir2011.Text) <> strctMySubject.sDataDir(11) Then
                     chk2011.Checked = (Trim(txtDir2011.Text) <> "")
                 End If
-                If Trim(txtDir2010.Text).ToLower <> strctMySubject.sDataDir(10) Then
+                If Trim(txtDir2010.Text) <> strctMySubject.sDataDir(10) Then
                     chk2010.Checked = (Trim(txtDir2010.Text) <> "")
                 End If
-                If Trim(txtDir2009.Text).ToLower <> strctMySubject.sDataDir(9) Then
+                If Trim(txtDir2009.Text) <> strctMySubject.sDataDir(9) Then
                     chk2009.Checked = (Trim(txtDir2009.Text) <> "")
                 End If
-                If Trim(txtDir2008.Text).ToLower <> strctMySubject.sDataDir(8) Then
+                If Trim(txtDir2008.Text) <> strctMySubject.sDataDir(8) Then
                     chk2008.Checked = (Trim(txtDir2008.Text) <> "")
                 End If
-                If Trim(txtDir2007.Text).ToLower <> strctMySubject.sDataDir(7) Then
+                If Trim(txtDir2007.Text) <> strctMySubject.sDataDir(7) Then
                     chk2007.Checked = (Trim(txtDir2007.Text) <> "")
                 End If
-                If Trim(txtDir2006.Text).ToLower <> strctMySubject.sDataDir(6) Then
+                If Trim(txtDir2006.Text) <> strctMySubject.sDataDir(6) Then
                     chk2006.Checked = (Trim(txtDir2006.Text) <> "")
                 End If
-                If Trim(txtDir2005.Text).ToLower <> strctMySubject.sDataDir(5) Then
+                If Trim(txtDir2005.Text) <> strctMySubject.sDataDir(5) Then
                     chk2005.Checked = (Trim(txtDir2005.Text) <> "")
                 End If
-                If Trim(txtDir2004.Text).ToLower <> strctMySubject.sDataDir(4) Then
+                If Trim(txtDir2004.Text) <> strctMySubject.sDataDir(4) Then
                     chk2004.Checked = (Trim(txtDir2004.Text) <> "")
                 End If
-                If Trim(txtDir2003.Text).ToLower <> strctMySubject.sDataDir(3) Then
+                If Trim(txtDir2003.Text) <> strctMySubject.sDataDir(3) Then
                     chk2003.Checked = (Trim(txtDir2003.Text) <> "")
                 End If
-                If Trim(txtDir2002.Text).ToLower <> strctMySubject.sDataDir(2) Then
+                If Trim(txtDir2002.Text) <> strctMySubject.sDataDir(2) Then
                     chk2002.Checked = (Trim(txtDir2002.Text) <> "")
                 End If
-                If Trim(txtDir2001.Text).ToLower <> strctMySubject.sDataDir(1) Then
+                If Trim(txtDir2001.Text) <> strctMySubject.sDataDir(1) Then
                     chk2001.Checked = (Trim(txtDir2001.Text) <> "")
                 End If
-                If Trim(txtDir2000.Text).ToLower <> strctMySubject.sDataDir(0) Then
+                If Trim(txtDir2000.Text) <> strctMySubject.sDataDir(0) Then
                     chk2000.Checked = (Trim(txtDir2000.Text) <> "")
                 End If
             End If

@@ -280,8 +280,10 @@ Partial Public Class frmOption
                             Try
                                 ' AllDialogs shows the Windows copy progress and overwrite prompt.
                                 ' With DoNothing, cancelling does not throw. Any error is ignored
-                                ' and the loop moves on to the next file.
-                                My.Computer.FileSystem.CopyFile( _
+                                ' and the loop moves on to the next file. FileIO.FileSystem is called
+                                ' directly: Mono's My.Computer.FileSystem.CopyFile with these options
+                                ' copies a directory instead and fails.
+                                FileIO.FileSystem.CopyFile( _
                                        dragPath, _
                                        strctMySubject.sInitTempDir & "\word\" & Path.GetFileName(dragPath), _
                                        FileIO.UIOption.AllDialogs, _
@@ -294,7 +296,7 @@ Partial Public Class frmOption
                     Case ".jtt", ".jttc"
                         If rdoIchitaro.Checked Then
                             Try
-                                My.Computer.FileSystem.CopyFile( _
+                                FileIO.FileSystem.CopyFile( _
                                        dragPath, _
                                        strctMySubject.sInitTempDir & "\ICHITARO\" & Path.GetFileName(dragPath), _
                                        FileIO.UIOption.AllDialogs, _
@@ -707,7 +709,7 @@ Partial Public Class frmOption
                         Case ".dot", ".dotx"
                             If rdoWord.Checked Then
                                 Try
-                                    My.Computer.FileSystem.CopyFile( _
+                                    FileIO.FileSystem.CopyFile( _
                                            sFileTempatePath, _
                                            strctMySubject.sInitTempDir & "\word\" & Path.GetFileName(sFileTempatePath), _
                                            FileIO.UIOption.AllDialogs, _
@@ -720,7 +722,7 @@ Partial Public Class frmOption
                         Case ".jtt", ".jttc"
                             If rdoIchitaro.Checked Then
                                 Try
-                                    My.Computer.FileSystem.CopyFile( _
+                                    FileIO.FileSystem.CopyFile( _
                                            sFileTempatePath, _
                                            strctMySubject.sInitTempDir & "\ICHITARO\" & Path.GetFileName(sFileTempatePath), _
                                            FileIO.UIOption.AllDialogs, _

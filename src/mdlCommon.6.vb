@@ -50,12 +50,13 @@ Partial Module mdlCommon
 			'エラーの場合はFalseに書き換える
 			pb_bConfigWriteSuccess = True
 
-			' Data folders and proxy are written only for admin users on a form that has the 2012
-			' folder box. Everything else below is written for every user.
-			If Not IsNothing(strctSetOpt.txtDir2012) And strctMySubject.sUserLevel = "admin" Then 'UAC対応　adminユーザーのみ実行
+			' Data folders (on a form that has the 2012 folder box) and proxy are written only for
+			' admin users. Everything else below is written for every user.
+			If strctMySubject.sUserLevel = "admin" Then 'UAC対応　adminユーザーのみ実行
 
 				'管理者モードで実行するためUACのダイアログが表示される！
 				SetRegValueUAC(True, True, "", "", "")
+				If Not IsNothing(strctSetOpt.txtDir2012) Then
 				sDir = Trim(strctSetOpt.txtDir2012.Text)
 				' An existing folder is stored and an empty box clears the value. A non-empty
 				' folder that does not exist only warns and clears the success flag. Its registry
@@ -175,6 +176,7 @@ Partial Module mdlCommon
 					pb_bConfigWriteSuccess = False
 				Else
 					SetRegValueUAC(False, True, "", "DataDir00", "")
+				End If
 				End If
 
 				'Proxy関連設定UAC

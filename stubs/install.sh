@@ -12,7 +12,7 @@ BIN=${XAM_BIN:-$ROOT/src/bin/Debug/net48}
 DIR=$(mkdir -p "${1:-$HOME/Xam12PS}" && cd "${1:-$HOME/Xam12PS}" && pwd)
 [ -f "$BIN/Xam12PS.exe" ] || { echo "build src/Xam12PS.vbproj first" >&2; exit 1; }
 
-mkdir -p "$DIR"/Database/Update "$DIR"/Template/{Word,ICHITARO} "$DIR"/Data12/{TXT,PDF,WORD,ICHITARO,voice} "$DIR"/Source
+mkdir -p "$DIR"/Database/Update "$DIR"/Template/{Word,ICHITARO} "$DIR"/Data12/{TXT,PDF,WORD,ICHITARO,voice}/N000 "$DIR"/Source
 ln -sfn Word "$DIR/Template/word";     ln -sfn Word "$DIR/Template/WORD"
 ln -sfn ICHITARO "$DIR/Template/Ichitaro"
 ln -sfn WORD "$DIR/Data12/Word";       ln -sfn WORD "$DIR/Data12/word"
