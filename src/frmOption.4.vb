@@ -317,10 +317,11 @@ Partial Public Class frmOption
 
 
     ''' <summary>
-    ''' Cancel writes nothing to the registry. Setting bFinished lets the Closing handler allow the
-    ''' close.
+    ''' Cancel writes nothing to the registry, so no year change is left for frmMain to offer a
+    ''' restart for. Setting bFinished lets the Closing handler allow the close.
     ''' </summary>
     Private Sub btnCan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCan.Click
+        pb_bChangeConfigFlag = False
         bFinished = True
         Me.Close()
     End Sub

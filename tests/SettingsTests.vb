@@ -95,6 +95,18 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub CancelAfterChangingAYearOffersNoRestart()
+        Using f As New frmOption
+            LoadOptions(f, "setObject")
+            pb_bChangeConfigFlag = False
+            f.chk2012.Checked = True
+            Assert.True(pb_bChangeConfigFlag)
+            CallPrivate(f, "btnCan_Click", f.btnCan, EventArgs.Empty)
+            Assert.False(pb_bChangeConfigFlag)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DroppedTemplateIsAddedAndOnlyItCanBeDeleted()
         Dim sMine As String = IO.Path.Combine(sTempDir, "自作.dot")
         IO.File.WriteAllText(sMine, "")
