@@ -186,21 +186,21 @@ Partial Public Class frmMain
             iRowCount = dtTable.Rows.Count
             For iCounter = 0 To iRowCount - 1
                 With dtTable.Rows(iCounter)
-                    ' Column order must match the header line: columns 2 to 21 and then 23, 21
-                    ' values in all. Each value is quoted but its contents are written as they
+                    ' Column order must match the header line: table columns 1 to 20 and then 22
+                    ' (CommonNo), 21 values in all. Each value is quoted but its contents are written as they
                     ' stand.
-                    sLine = ControlChars.Quote & .Item(2) & ControlChars.Quote & ","
+                    sLine = ControlChars.Quote & .Item(1) & ControlChars.Quote & ","
+                    sLine = sLine & ControlChars.Quote & .Item(2) & ControlChars.Quote & ","
                     sLine = sLine & ControlChars.Quote & .Item(3) & ControlChars.Quote & ","
                     sLine = sLine & ControlChars.Quote & .Item(4) & ControlChars.Quote & ","
                     sLine = sLine & ControlChars.Quote & .Item(5) & ControlChars.Quote & ","
                     sLine = sLine & ControlChars.Quote & .Item(6) & ControlChars.Quote & ","
                     sLine = sLine & ControlChars.Quote & .Item(7) & ControlChars.Quote & ","
                     sLine = sLine & ControlChars.Quote & .Item(8) & ControlChars.Quote & ","
-                    sLine = sLine & ControlChars.Quote & .Item(9) & ControlChars.Quote & ","
-                    ' pv_ciColumnDaimonID is column 10, the 大問 field. This constant also sets the
-                    ' export's ninth column, so changing it for the TADDTEST menu changes the CSV
-                    ' too.
-                    sLine = sLine & ControlChars.Quote & .Item(pv_ciColumnDaimonID) & ControlChars.Quote & ","
+                    ' The table is in SELECT order (no check column in front), so the 大問 field
+                    ' is pv_ciColumnDaimonID - 1.
+                    sLine = sLine & ControlChars.Quote & .Item(pv_ciColumnDaimonID - 1) & ControlChars.Quote & ","
+                    sLine = sLine & ControlChars.Quote & .Item(10) & ControlChars.Quote & ","
                     sLine = sLine & ControlChars.Quote & .Item(11) & ControlChars.Quote & ","
                     sLine = sLine & ControlChars.Quote & .Item(12) & ControlChars.Quote & ","
                     sLine = sLine & ControlChars.Quote & .Item(13) & ControlChars.Quote & ","
@@ -211,8 +211,7 @@ Partial Public Class frmMain
                     sLine = sLine & ControlChars.Quote & .Item(18) & ControlChars.Quote & ","
                     sLine = sLine & ControlChars.Quote & .Item(19) & ControlChars.Quote & ","
                     sLine = sLine & ControlChars.Quote & .Item(20) & ControlChars.Quote & ","
-                    sLine = sLine & ControlChars.Quote & .Item(21) & ControlChars.Quote & ","
-                    sLine = sLine & ControlChars.Quote & .Item(23) & ControlChars.Quote
+                    sLine = sLine & ControlChars.Quote & .Item(22) & ControlChars.Quote
                 End With
                 swCSVFile.WriteLine(sLine)
             Next

@@ -373,10 +373,10 @@ Partial Public Class frmMain
                         End If
                     Next
                 Case 1
-                    dtMainDetail.Rows(iRow)(20) = sTargetStr
+                    dtMainDetail.Rows(iRow)(21) = sTargetStr
                     For i = 0 To dtMainIndex.Rows.Count - 1
-                        If dtMainIndex.Rows(i)(22) = sDaimonID Then
-                            dtMainIndex.Rows(i)(21) = sTargetStr
+                        If dtMainIndex.Rows(i)(21) = sDaimonID Then
+                            dtMainIndex.Rows(i)(20) = sTargetStr
                         End If
                     Next
             End Select

@@ -177,7 +177,7 @@ Namespace Global.System.Data.OleDb
                         While r.Read()
                             Dim row As DataRow = dt.NewRow()
                             For i As Integer = 0 To r.FieldCount - 1
-                                Dim v As Object = If(bDate(i), r.GetString(i), r.GetValue(i))
+                                Dim v As Object = If(bDate(i) AndAlso Not r.IsDBNull(i), r.GetString(i), r.GetValue(i))
                                 If bDate(i) AndAlso Not r.IsDBNull(i) Then v = JetSql.ParseDate(CStr(v))
                                 row(cols(i)) = If(v, DBNull.Value)
                             Next
@@ -221,7 +221,7 @@ Namespace Global.System.Data.OleDb
                         End If
                         j += 1
                     End While
-                    sb.Append(sql, i, Math.Min(j + 1, sql.Length) - i)
+                    sb.Append(DateText(sql.Substring(i, Math.Min(j + 1, sql.Length) - i)))
                     i = j + 1
                 Else
                     Dim j As Integer = sql.IndexOf("'"c, i)
@@ -231,6 +231,15 @@ Namespace Global.System.Data.OleDb
                 End If
             End While
             Return QuoteNumberAfterLeftRight(sb.ToString())
+        End Function
+
+        ' Jet keeps a date given as text ('2012/04/01 9:05:00', VB's general date) as a date; here
+        ' it is written with two-digit hours so that it sorts as a date.
+        Private Function DateText(ByVal sLiteral As String) As String
+            If Not Regex.IsMatch(sLiteral, "^'\d{4}/\d{1,2}/\d{1,2} \d{1,2}:\d{2}:\d{2}'$") Then Return sLiteral
+            Dim v As Object = ParseDate(sLiteral.Trim("'"c))
+            If v Is DBNull.Value Then Return sLiteral
+            Return "'" & CDate(v).ToString("yyyy/MM/dd HH:mm:ss", CultureInfo.InvariantCulture) & "'"
         End Function
 
         Private Function ConvertCode(ByVal s As String, ByVal savedQueries As Collections.Generic.Dictionary(Of String, String)) As String

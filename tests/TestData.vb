@@ -64,3 +64,20 @@ INSERT INTO MainIndex (FileID,DaimonID,NendoCode,UnivCode,DaimonNo,DocExistCode,
         End With
     End Sub
 End Module
+
+' Rows for the search conditions that AddQuestions does not reach: faculty lines (系統/分野),
+' kana rows, a third 2012 question of 浪速大学 (後期, B方式, March), school types センター/公立.
+Public Module TestDataSearch
+    Public Sub AddSearchRows(ByVal sFile As String)
+        TestData.Exec(sFile, "
+INSERT INTO KousyuIndex VALUES (0,'センター'),(3,'公立');
+INSERT INTO KeitouIndex VALUES (100,'理学系','理学系'),(101,'理学系','物理学科'),(200,'工学系','工学系'),(203,'工学系','電気工学科');
+INSERT INTO AiueoIndex VALUES (11,'あ','あ行'),(31,'と','た行'),(41,'な','な行');
+UPDATE UnivIndex SET AiueoCode=31 WHERE UnivCode=101;
+UPDATE UnivIndex SET AiueoCode=41 WHERE UnivCode=202;
+INSERT INTO FileIndex VALUES (3,'N003P0','工学部電気工学科(B方式)','3/12','後期日程','@203');
+INSERT INTO MainIndex (FileID,DaimonID,NendoCode,UnivCode,DaimonNo,DocExistCode,AnsExistCode,Bunrui1,Bunrui2,KaihouCode,NanidoCode,ExamText,MainMemo,ExtraMemo) VALUES
+ (3,1,2012,202,'N003P01',1,0,1110,NULL,2,3,'電場中の荷電粒子の運動。','','備考C');
+UPDATE MainIndex SET UserFlag=0 WHERE UserFlag IS NULL;")
+    End Sub
+End Module
