@@ -81,3 +81,24 @@ INSERT INTO MainIndex (FileID,DaimonID,NendoCode,UnivCode,DaimonNo,DocExistCode,
 UPDATE MainIndex SET UserFlag=0 WHERE UserFlag IS NULL;")
     End Sub
 End Module
+
+' Answers the message boxes that the code always shows (as CarryOverTests does): while the action
+' runs, a timer gives each box the result and keeps its title.
+Public Module TestDataBoxes
+    Public Function AnswerBoxes(ByVal act As Action, ByVal result As Windows.Forms.DialogResult) As List(Of String)
+        Dim titles As New List(Of String)
+        Dim t As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Windows.Forms.Form In Windows.Forms.Application.OpenForms
+                                   If f.GetType().Name = "MessageBoxForm" Then titles.Add(f.Text) : f.DialogResult = result : Exit For
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            act()
+        Finally
+            t.Dispose()
+        End Try
+        Return titles
+    End Function
+End Module

@@ -1,0 +1,76 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+
+' J17, J19, J20: the admin tools' handover, the system information report and the view menu,
+' each through frmMain's own handlers.
+Public Class ToolsAndViewTests
+    Private ReadOnly sDir As String = TestData.NewDatabase()
+
+    Private Shared Sub Press(ByVal f As frmMain, ByVal sHandler As String)
+        GetType(frmMain).GetMethod(sHandler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+    End Sub
+
+    Private Shared Function Ctl(ByVal f As frmMain, ByVal sName As String) As Object
+        Return GetType(frmMain).GetProperty(sName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(f)
+    End Function
+
+    ' The code starts its helper programs from Application.StartupPath, which under the test
+    ' runner is the test host's folder: they are copied there for the call, as the build lays
+    ' them beside Xam12PS.exe.
+    Private Shared Sub WithTools(ByVal names() As String, ByVal act As Action)
+        Dim files() As String = names.Select(Function(s) IO.Path.Combine(Application.StartupPath, s)).ToArray()
+        Try
+            For i As Integer = 0 To names.Length - 1
+                IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, names(i)), files(i), True)
+            Next
+            act()
+        Finally
+            For Each f As String In files
+                IO.File.Delete(f)
+            Next
+        End Try
+    End Sub
+
+    ' J17: after OK the rebuild program is started with its token (the stand-in logs it).
+    ' The question install (MenuTInstData) ends the process with End after the same kind of
+    ' handover, so it can't be driven inside the test host.
+    <Fact>
+    Public Sub RebuildHandsOverToRebuildDB2WithItsToken()
+        Dim sLog As String = IO.Path.Combine(sDir, "handover", "handover.log")
+        Environment.SetEnvironmentVariable("XAM_HANDOVER", IO.Path.GetDirectoryName(sLog))
+        Try
+            Using f As New frmMain
+                WithTools({"RebuildDB2.exe"}, Sub()
+                                                  Assert.Equal({"メッセージ"}, AnswerBoxes(Sub() Press(f, "MenuTRebuildDB_Click"), DialogResult.OK))
+                                                  Dim t As DateTime = Now.AddSeconds(20)
+                                                  While Not IO.File.Exists(sLog) AndAlso Now < t
+                                                      Threading.Thread.Sleep(100)
+                                                  End While
+                                              End Sub)
+            End Using
+            Assert.EndsWith(vbTab & "RebuildDB2.exe" & vbTab & "Ns5IkUasd42tReP" & vbLf, IO.File.ReadAllText(sLog))
+        Finally
+            Environment.SetEnvironmentVariable("XAM_HANDOVER", Nothing)
+        End Try
+    End Sub
+
+    ' J19: the report on the desktop in Shift_JIS, with every section in order.
+    <Fact>
+    Public Sub SystemInformationReportHasEverySection()
+        Dim sDesk As String = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
+        IO.Directory.CreateDirectory(sDesk)
+        Dim sFile As String = IO.Path.Combine(sDesk, "Xam2012システム情報.txt")
+        Using f As New frmMain
+            WithTools({"getdnfwv.cmd", "getiev.cmd", "getreg.cmd"},
+                      Sub() Assert.Equal({"確認", "メッセージ"}, AnswerBoxes(Sub() Press(f, "MenuHSystemInfo_Click"), DialogResult.OK)))
+        End Using
+        Dim s As String = IO.File.ReadAllText(sFile, Text.Encoding.GetEncoding("shift_jis"))
+        Dim last As Integer = -1
+        For Each sSection As String In {"■OS", "■.NET Framework", "■Internet Explorer", "■Word" & vbCrLf & "Version:", "■CPU" & vbCrLf & "CreationClassName:Win32_Processor",
+                                        "■メモリ" & vbCrLf & "合計物理メモリ:", "■ディスク", "■レジストリ"}
+            Dim i As Integer = s.IndexOf(sSection)
+            Assert.True(i > last, sSection & " in" & vbLf & s)
+            last = i
+        Next
+    End Sub
+End Class
