@@ -2,8 +2,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 
 ' J16 and J18: web update timing and the help menu's PDF manual, through the program's own code.
-' The rebuild, question install and system information (J17, J19) open with a confirmation
-' MessageBox, so they are tried in the running program only.
+' The rebuild and system information (J17, J19) are in ToolsAndViewTests.
 Public Class HandoverTests
 
     ' J16: once the handover has recorded its time, the next start waits for the mode's interval.

@@ -73,4 +73,52 @@ Public Class ToolsAndViewTests
             last = i
         Next
     End Sub
+
+    ' J20: on the shown window, the search area and the preview open and close with their menu
+    ' checks and button images, a double click on the quick view toggles the info tabs (Load
+    ' shows them), and a resize centres the preview button.
+    ' Exit ends the process (End), so it is not driven here.
+    <Fact>
+    Public Sub ViewShowsAndHidesAreasAndEnlargesTheQuickView()
+        TestData.AddQuestions(IO.Path.Combine(sDir, "IndexTbl_P.mdb"))
+        TestData.SelectYears(2011, 2012)
+        strctMySubject.sZenbunKensakuPreView = "normal" : strctMySubject.sUserLevel = ""
+        Using f As New frmMain
+            Assert.Empty(AnswerBoxes(Sub()
+                                         f.Show()
+                                         Application.DoEvents()
+                                     End Sub, DialogResult.OK))
+            Dim searchArea As Control = Ctl(f, "PanelLeftBaseMid"), preview As Control = Ctl(f, "PanelRight")
+            Dim tabs As Control = Ctl(f, "TabCtrPreview"), quick As Control = Ctl(f, "rtxtKaniHyouji")
+            Assert.True(searchArea.Visible And preview.Visible And tabs.Visible)
+
+            Press(f, "btnHistoryControl_Click")
+            Assert.False(searchArea.Visible Or Ctl(f, "MenuESearchCommand").Checked)
+            Assert.Equal(2, Ctl(f, "btnHistoryControl").ImageIndex)
+            Press(f, "MenuESearchCommand_Click")
+            Assert.True(searchArea.Visible And Ctl(f, "MenuESearchCommand").Checked)
+            Assert.Equal(0, Ctl(f, "btnHistoryControl").ImageIndex)
+
+            Dim iWidth As Integer = preview.Width
+            Press(f, "btnPreviewControl_Click")
+            Assert.False(preview.Visible Or Ctl(f, "MenuEPreView").Checked Or Ctl(f, "MenuEMaxMin").Enabled)
+            Assert.Equal(2, Ctl(f, "btnPreviewControl").ImageIndex)
+            Press(f, "MenuEPreView_Click")
+            Assert.True(preview.Visible And Ctl(f, "MenuEPreView").Checked And Ctl(f, "MenuEMaxMin").Enabled)
+            Assert.Equal({0, iWidth}, {Ctl(f, "btnPreviewControl").ImageIndex, preview.Width})
+
+            Dim iSmall As Integer = quick.Height
+            Press(f, "rtxtKaniHyouji_DoubleClick")
+            Assert.False(tabs.Visible)
+            Assert.True(quick.Height > iSmall)
+            Press(f, "MenuEMaxMin_Click")
+            Assert.True(tabs.Visible)
+            Assert.Equal(iSmall, quick.Height)
+
+            f.Height = 700
+            Application.DoEvents()
+            Assert.Equal((700 - Ctl(f, "btnPreviewControl").Height) \ 2, Ctl(f, "btnPreviewControl").Top)
+            f.Close()
+        End Using
+    End Sub
 End Class
