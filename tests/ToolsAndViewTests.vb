@@ -4,7 +4,14 @@ Imports System.Windows.Forms
 ' J17, J19, J20: the admin tools' handover, the system information report and the view menu,
 ' each through frmMain's own handlers.
 Public Class ToolsAndViewTests
+    Implements IDisposable
     Private ReadOnly sDir As String = TestData.NewDatabase()
+
+    ' Closing frmMain marks the program as shutting down for every form; the next test's forms
+    ' start afresh, as a new run of the program would.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        pb_bClosingForm = False
+    End Sub
 
     Private Shared Sub Press(ByVal f As frmMain, ByVal sHandler As String)
         GetType(frmMain).GetMethod(sHandler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
