@@ -17,7 +17,7 @@ CREATE TABLE MainIndex (
   ExamText     MEMO,
   MainMemo     MEMO,
   ExtraMemo    MEMO,
-  UserFlag     INT,          -- type unknown (INT or BIT)
+  UserFlag     INT DEFAULT 0, -- type unknown (INT or BIT); Access gives number fields the default 0
   UpdateDate   JETDATE,      -- Jet: DATETIME; stored as 'yyyy/MM/dd'
   UpdateVer    INT,
   CommonNo     TEXT(50) COLLATE NOCASE,
@@ -140,20 +140,4 @@ INSERT INTO JetSavedQuery VALUES ('検索結果表示用クエリ', '(((((((((((
   LEFT JOIN BunruiIndex AS BunruiIndex_7 ON MainIndex.Bunrui8 = BunruiIndex_7.BunruiCode)
   LEFT JOIN NanidoIndex ON MainIndex.NanidoCode = NanidoIndex.NanidoCode)
   LEFT JOIN KaihouIndex ON MainIndex.KaihouCode = KaihouIndex.KaihouCode)');
-INSERT INTO JetSavedQuery VALUES ('preView', '((((((((((((((((MainIndex
-  INNER JOIN FileIndex  ON MainIndex.FileID = FileIndex.FileID)
-  LEFT JOIN UnivIndex   ON MainIndex.UnivCode = UnivIndex.UnivCode)
-  LEFT JOIN KousyuIndex ON UnivIndex.KousyuCode = KousyuIndex.KousyuCode)
-  LEFT JOIN PrefIndex   ON UnivIndex.PrefCode = PrefIndex.PrefCode)
-  LEFT JOIN ExistIndex  ON MainIndex.DocExistCode = ExistIndex.ExistCode)
-  LEFT JOIN ExistIndex_1 ON MainIndex.AnsExistCode = ExistIndex_1.ExistCode)
-  LEFT JOIN BunruiIndex ON MainIndex.Bunrui1 = BunruiIndex.BunruiCode)
-  LEFT JOIN BunruiIndex AS BunruiIndex_1 ON MainIndex.Bunrui2 = BunruiIndex_1.BunruiCode)
-  LEFT JOIN BunruiIndex AS BunruiIndex_2 ON MainIndex.Bunrui3 = BunruiIndex_2.BunruiCode)
-  LEFT JOIN BunruiIndex AS BunruiIndex_3 ON MainIndex.Bunrui4 = BunruiIndex_3.BunruiCode)
-  LEFT JOIN BunruiIndex AS BunruiIndex_4 ON MainIndex.Bunrui5 = BunruiIndex_4.BunruiCode)
-  LEFT JOIN BunruiIndex AS BunruiIndex_5 ON MainIndex.Bunrui6 = BunruiIndex_5.BunruiCode)
-  LEFT JOIN BunruiIndex AS BunruiIndex_6 ON MainIndex.Bunrui7 = BunruiIndex_6.BunruiCode)
-  LEFT JOIN BunruiIndex AS BunruiIndex_7 ON MainIndex.Bunrui8 = BunruiIndex_7.BunruiCode)
-  LEFT JOIN NanidoIndex ON MainIndex.NanidoCode = NanidoIndex.NanidoCode)
-  LEFT JOIN KaihouIndex ON MainIndex.KaihouCode = KaihouIndex.KaihouCode)');
+INSERT INTO JetSavedQuery SELECT 'preView', FromSql FROM JetSavedQuery WHERE Name = '検索結果表示用クエリ';
