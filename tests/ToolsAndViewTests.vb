@@ -89,7 +89,7 @@ Public Class ToolsAndViewTests
     Public Sub ViewShowsAndHidesAreasAndEnlargesTheQuickView()
         TestData.AddQuestions(IO.Path.Combine(sDir, "IndexTbl_P.mdb"))
         TestData.SelectYears(2011, 2012)
-        strctMySubject.sZenbunKensakuPreView = "normal" : strctMySubject.sUserLevel = ""
+        strctMySubject.sZenbunKensakuPreView = "normal" : strctMySubject.sUserLevel = "" : strctMySubject.sInitWpApp = "Word"
         Using f As New frmMain
             Assert.Empty(AnswerBoxes(Sub()
                                          f.Show()
