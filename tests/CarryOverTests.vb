@@ -62,19 +62,10 @@ Public Class CarryOverTests
 
     ' UpdateNewDB ends with a completion message box: a timer closes it and keeps its title.
     Private Function RunUpdateNewDB() As String
-        Dim sTitle As String = Nothing
-        Dim t As New Windows.Forms.Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As Windows.Forms.Form In Windows.Forms.Application.OpenForms
-                                   If f.GetType().Name = "MessageBoxForm" Then sTitle = f.Text : f.Close() : Exit For
-                               Next
-                           End Sub
-        t.Start()
         Using frm As New frmSucceedDB
-            GetType(frmSucceedDB).GetMethod("UpdateNewDB", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing)
+            Dim s As String = MessageBoxes.Answer(Sub() GetType(frmSucceedDB).GetMethod("UpdateNewDB", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing))
+            Return If(s Is Nothing, Nothing, s.Split("|"c)(0))
         End Using
-        t.Dispose()
-        Return sTitle
     End Function
 
     <Fact>

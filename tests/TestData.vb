@@ -81,3 +81,28 @@ INSERT INTO MainIndex (FileID,DaimonID,NendoCode,UnivCode,DaimonNo,DocExistCode,
 UPDATE MainIndex SET UserFlag=0 WHERE UserFlag IS NULL;")
     End Sub
 End Module
+
+' Runs code that shows a message box: a timer closes the box. Returns "title|text" of the box, or
+' Nothing when none was shown.
+Public Module MessageBoxes
+    Public Function Answer(ByVal a As Action) As String
+        Dim sSeen As String = Nothing
+        Dim t As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Windows.Forms.Form In Windows.Forms.Application.OpenForms
+                                   If f.GetType().Name = "MessageBoxForm" Then
+                                       Dim fi As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                       sSeen = f.Text & "|" & If(fi Is Nothing, "", CStr(fi.GetValue(f)))
+                                       f.Close() : Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            a()
+        Finally
+            t.Dispose()
+        End Try
+        Return sSeen
+    End Function
+End Module
