@@ -82,15 +82,20 @@ UPDATE MainIndex SET UserFlag=0 WHERE UserFlag IS NULL;")
     End Sub
 End Module
 
-' Answers the message boxes that the code always shows (as CarryOverTests does): while the action
-' runs, a timer gives each box the result and keeps its title.
+' Answers the message boxes that the code always shows: while the action runs, a timer gives
+' each box the result and keeps its title (and, in texts, "title|text").
 Public Module TestDataBoxes
-    Public Function AnswerBoxes(ByVal act As Action, ByVal result As Windows.Forms.DialogResult) As List(Of String)
+    Public Function AnswerBoxes(ByVal act As Action, ByVal result As Windows.Forms.DialogResult, Optional ByVal texts As List(Of String) = Nothing) As List(Of String)
         Dim titles As New List(Of String)
         Dim t As New Windows.Forms.Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
                                For Each f As Windows.Forms.Form In Windows.Forms.Application.OpenForms
-                                   If f.GetType().Name = "MessageBoxForm" Then titles.Add(f.Text) : f.DialogResult = result : Exit For
+                                   If f.GetType().Name = "MessageBoxForm" Then
+                                       Dim fi As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                       titles.Add(f.Text)
+                                       If texts IsNot Nothing Then texts.Add(f.Text & "|" & If(fi Is Nothing, "", CStr(fi.GetValue(f))))
+                                       f.DialogResult = result : Exit For
+                                   End If
                                Next
                            End Sub
         t.Start()
@@ -100,5 +105,14 @@ Public Module TestDataBoxes
             t.Dispose()
         End Try
         Return titles
+    End Function
+End Module
+
+' Runs code that shows a message box and closes it: "title|text" of the last box, or Nothing.
+Public Module MessageBoxes
+    Public Function Answer(ByVal a As Action) As String
+        Dim texts As New List(Of String)
+        AnswerBoxes(a, Windows.Forms.DialogResult.Cancel, texts)
+        Return texts.LastOrDefault()
     End Function
 End Module
