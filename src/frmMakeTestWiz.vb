@@ -714,7 +714,8 @@ Public Class frmMakeTestWiz
                 sFileName = strctMySubject.sInitTempDir & IsAppendSeparator(strctMySubject.sInitTempDir) & pv_csLayout_ETC
             End If
 
-            pBoxFormat.Image = Image.FromFile(sFileName)
+            ' Read through the managed file API, which takes the "\" path; GDI+ off Windows does not.
+            pBoxFormat.Image = Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(sFileName)))
         Catch ex As Exception
             MessageBox.Show("(lboxSelectFormat_SelectedIndexChanged)エラー番号：" & Err.Number & vbCrLf & Err.Description, "エラー")
         End Try
