@@ -4,7 +4,7 @@ Imports DataGridExLib
 
 ' J11–J13: the test tray, making a test through the wizard and the Word stand-in, and the test
 ' history, each driven through the main window's own handlers (the form is made but not shown).
-' Questions N001P01, N001P02 (2012) and M002P01 (2011) have Word files; M002P02 has none and
+' Questions N001P01, N001P02 (2012) and M002P01 (2011) have Word and Ichitaro files; M002P02 has none and
 ' N001P03 is not edited.
 Public Class TestTrayTests
     Private ReadOnly sDir As String
@@ -20,14 +20,22 @@ Public Class TestTrayTests
         For Each sCode As String In {"N001P01", "N001P02", "M002P01"}
             Dim sYear As String = If(sCode(0) = "N"c, "12", "11")
             strctMySubject.sDataDir(CInt(sYear)) = IO.Path.Combine(sDir, "Data" & sYear)
-            Dim sWord As String = IO.Path.Combine(sDir, "Data" & sYear, "Word", sCode.Substring(0, 4))
-            IO.Directory.CreateDirectory(sWord)
-            IO.File.WriteAllText(IO.Path.Combine(sWord, sCode & ".DOC"), "【問題】" & vbCrLf & "問" & sCode & vbCrLf)
-            IO.File.WriteAllText(IO.Path.Combine(sWord, sCode & "a.DOC"), "【解答】" & vbCrLf & "答" & sCode & vbCrLf)
+            ' The main window looks for .DOC and the wizard for .doc; this file system tells them apart.
+            ' Two empty lines end each file, as Ichitaro's copy leaves out the line above its end.
+            For Each sExt As String In {"Word/.DOC", "Word/.doc", "Ichitaro/.JTD", "Ichitaro/.jtd"}
+                Dim sWp As String = IO.Path.Combine(sDir, "Data" & sYear, sExt.Split("/"c)(0), sCode.Substring(0, 4))
+                IO.Directory.CreateDirectory(sWp)
+                IO.File.WriteAllText(IO.Path.Combine(sWp, sCode & sExt.Split("/"c)(1)), "【問題】" & vbCrLf & "問" & sCode & vbCrLf & vbCrLf & vbCrLf)
+                IO.File.WriteAllText(IO.Path.Combine(sWp, sCode & "a" & sExt.Split("/"c)(1)), "【解答】" & vbCrLf & "答" & sCode & vbCrLf & vbCrLf & vbCrLf)
+            Next
         Next
         strctMySubject.sInitTempDir = IO.Path.Combine(sDir, "Template")
         IO.Directory.CreateDirectory(IO.Path.Combine(sDir, "Template", "word"))
         IO.File.WriteAllText(IO.Path.Combine(sDir, "Template", "word", "B5縦-無地.dot"), "")
+        For Each sFolder As String In {"ICHITARO", "Ichitaro"}   ' the list reads one, the wizard opens the other
+            IO.Directory.CreateDirectory(IO.Path.Combine(sDir, "Template", sFolder))
+            IO.File.WriteAllText(IO.Path.Combine(sDir, "Template", sFolder, "B5縦-無地.jtt"), "")
+        Next
         Using bmp As New Drawing.Bitmap(4, 4)
             bmp.Save(IO.Path.Combine(sDir, "Template", "B5縦-無地.BMP"), Drawing.Imaging.ImageFormat.Bmp)
         End Using
@@ -75,7 +83,8 @@ Public Class TestTrayTests
     End Sub
 
     ' Runs the action while a timer answers the forms it shows: each one is handed to the
-    ' callback (which names it) and then closed.
+    ' callback (which names it) and then closed, outside the tick, so that the callback may show
+    ' forms of its own.
     Private Function WhileAnswering(ByVal a As Action, ByVal answer As Func(Of Form, String)) As List(Of String)
         Dim seen As New List(Of String)
         Dim busy As New List(Of Form)
@@ -84,13 +93,15 @@ Public Class TestTrayTests
                                For Each fm As Form In Application.OpenForms
                                    If fm Is f OrElse busy.Contains(fm) Then Continue For
                                    busy.Add(fm)
-                                   Try
-                                       seen.Add(answer(fm))
-                                   Catch ex As Exception
-                                       seen.Add(ex.ToString())
-                                   End Try
-                                   fm.DialogResult = DialogResult.Cancel
-                                   fm.Close()
+                                   fm.BeginInvoke(Sub()
+                                                      Try
+                                                          seen.Add(answer(fm))
+                                                      Catch ex As Exception
+                                                          seen.Add(ex.ToString())
+                                                      End Try
+                                                      fm.DialogResult = DialogResult.Cancel
+                                                      fm.Close()
+                                                  End Sub)
                                    Exit For
                                Next
                            End Sub
@@ -123,5 +134,48 @@ Public Class TestTrayTests
         Grid("dgWel").CurrentRowIndex = 0
         Press("btnDown_Click")
         Assert.Equal({"N001P02", "N001P01", "M002P01"}, Codes("dgWel"))
+    End Sub
+    ' J12: テスト作成 from the three tray rows, through 作成 and the wizard's own button, in each
+    ' order mode (講語別, 別々, 問題のみ, 解答のみ): one document with each part under its heading and
+    ' info line, in order; each made test adds one history set of three rows.
+    <Theory>
+    <InlineData("word", "B5縦-無地.dot")>
+    <InlineData("Ichitaro", "B5縦-無地.jtt")>
+    Public Sub MakeTestAssemblesThePartsInEachOrderAndRecordsTheHistory(ByVal sWp As String, ByVal sTemplate As String)
+        Check("N001P01", "N001P02", "M002P01", "M002P02")
+        WhileAnswering(Sub() Press("btnPutTray_Click"), AddressOf Describe)
+        Dim codes = {"N001P01", "N001P02", "M002P01"}
+        Dim info = {"2012 東都大学 2/25 理学部", "2012 東都大学 2/25 理学部", "2011 浪速大学 1/20 工学部"}
+        Dim q = Enumerable.Range(0, 3).Select(Function(i) pv_csBookMarkDocA(i) & "<" & codes(i) & "> " & info(i) & " " & vbCrLf & "問" & codes(i)).ToArray()
+        Dim a = Enumerable.Range(0, 3).Select(Function(i) pv_csBookMarkAnsA(i) & "<" & codes(i) & "> " & info(i) & " " & vbCrLf & "答" & codes(i)).ToArray()
+        Dim expected = {q.Concat(a), Enumerable.Range(0, 3).SelectMany(Function(i) {q(i), a(i)}), q, a}
+        strctMySubject.sInitWpApp = sWp : strctMySubject.sDefTemplate = sTemplate
+        For iOrder As Integer = 0 To 3
+            strctMySubject.iTestMakeOrder = iOrder
+            Dim msgs = WhileAnswering(Sub() Press("btnMakeTest_Click"),
+                                      Function(fm)
+                                          If Not TypeOf fm Is frmMakeTestWiz Then Return Describe(fm)
+                                          GetType(frmMakeTestWiz).GetMethod("btnMakeTest_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fm, {Nothing, EventArgs.Empty})
+                                          Return Describe(fm)
+                                      End Function)
+            Assert.Single(msgs)
+            Dim sFile As String = IO.Directory.GetFiles(sOut).Single()
+            Dim sDoc As String = IO.File.ReadAllText(sFile)
+            IO.File.Delete(sFile)
+            Dim p As Integer = 0
+            For Each sPart As String In expected(iOrder)
+                p = sDoc.IndexOf(sPart, p, StringComparison.Ordinal)
+                Assert.True(p >= 0, iOrder & ": " & sPart & " missing or out of order in " & sDoc & String.Join("|", msgs))
+            Next
+            If iOrder >= 2 Then Assert.DoesNotContain(If(iOrder = 2, "答", "問"), sDoc)
+        Next
+        Dim sLog As String = ""
+        Using c As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & pb_sIndexFilePath), cmd As New Mono.Data.Sqlite.SqliteCommand("SELECT TestID, FileNo FROM TestLogIndex ORDER BY TestKey", c)
+            c.Open()
+            Using r = cmd.ExecuteReader()
+                While r.Read() : sLog &= r(0) & r(1) & " " : End While
+            End Using
+        End Using
+        Assert.Equal("1N001P01 1N001P02 1M002P01 2N001P01 2N001P02 2M002P01 3N001P01 3N001P02 3M002P01 4N001P01 4N001P02 4M002P01 ", sLog)
     End Sub
 End Class
