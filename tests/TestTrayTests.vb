@@ -124,4 +124,93 @@ Public Class TestTrayTests
         Press("btnDown_Click")
         Assert.Equal({"N001P02", "N001P01", "M002P01"}, Codes("dgWel"))
     End Sub
+    ' J13: rows written as the wizard writes them show as date → set → question in the history
+    ' tree; a set is renamed (a second set of the same day may not take its name), put back into
+    ' the tray with the question's memo, and a question and then a set are deleted.
+    <Fact>
+    Public Sub HistorySetsShowRenamePutBackAndDelete()
+        AddHistory(1, 1, "N001P01", "要復習") : AddHistory(2, 1, "N001P02", " ") : AddHistory(3, 2, "M002P01", " ")
+        Run("SetHistoryTree")
+        Assert.Equal("2012/04/05(1(N001P01|2012|国立|東京|東都大学|理学部|前期日程,N001P02|2012|国立|東京|東都大学|理学部|前期日程),2(M002P01|2012|国立|東京|東都大学|理学部|前期日程))", TreeText())
+        Dim tv As TreeView = CType(Ctl("tvHistory"), TreeView)
+        Pick(tv.Nodes(0).Nodes(0))
+        Run("tvHistory_BeforeLabelEdit", tv, New NodeLabelEditEventArgs(tv.Nodes(0).Nodes(0)))
+        Run("tvHistory_AfterLabelEdit", tv, New NodeLabelEditEventArgs(tv.Nodes(0).Nodes(0), "期末"))
+        Run("SetHistoryTree")
+        Pick(tv.Nodes(0).Nodes(1))
+        Run("tvHistory_BeforeLabelEdit", tv, New NodeLabelEditEventArgs(tv.Nodes(0).Nodes(1)))
+        Assert.Equal({"エラー"}, AnswerBoxes(Sub() Run("tvHistory_AfterLabelEdit", tv, New NodeLabelEditEventArgs(tv.Nodes(0).Nodes(1), "期末")), DialogResult.OK))
+        Run("SetHistoryTree")
+        Assert.Equal({"期末", "2"}, tv.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+        Assert.Equal({"期末", "期末", "2"}, SetNames())
+        Pick(tv.Nodes(0).Nodes(0))
+        Assert.Empty(WhileAnswering(Sub() Press("conMenuTrVw_Kakunou_Click"), AddressOf Describe))
+        Assert.Equal({"N001P01", "N001P02"}, Codes("dgWel"))
+        Dim g As clsDataGridEx = Grid("dgWel")
+        Assert.Equal("要復習", CStr(CType(g.DataSource, DataSet).Tables(g.DataMember).Rows(0)(21)))
+        Pick(tv.Nodes(0).Nodes(0).Nodes(1))
+        Assert.Equal({"確認"}, AnswerBoxes(Sub() Press("conMenuTrVw_DeleteNode_Click"), DialogResult.OK))
+        Pick(tv.Nodes(0).Nodes(1))
+        Assert.Equal({"確認"}, AnswerBoxes(Sub() Press("conMenuTrVw_DeleteNode_Click"), DialogResult.OK))
+        Assert.Equal("2012/04/05(期末(N001P01|2012|国立|東京|東都大学|理学部|前期日程))", TreeText())
+        Assert.Equal({"期末"}, SetNames())
+    End Sub
+
+    ' J13: the history goes out to CSV and comes back in as a new set after the rows are gone;
+    ' a history file of another subject, or a file of another format, is refused and adds nothing.
+    <Fact>
+    Public Sub HistoryCsvRoundTripAndForeignFilesRefused()
+        AddHistory(1, 1, "N001P01", "要復習") : AddHistory(2, 1, "M002P01", " ")
+        Run("SetHistoryTree")
+        Dim sBefore As String = TreeText()
+        Dim sFile As String = IO.Path.Combine(sDir, "his.csv")
+        Assert.Equal("", Export_His_CSV(sFile))
+        TestData.Exec(IO.Path.Combine(sDir, "IndexTbl_P.mdb"), "DELETE FROM TestLogIndex")
+        Assert.Equal("", Inport_His_CSV(sFile))
+        Run("SetHistoryTree")
+        ' The file is in the system code page (Shift_JIS on Japanese Windows, ASCII under Mono
+        ' when the LANG locale is not installed): the set comes back as far as it can hold it.
+        Assert.Equal(Text.Encoding.Default.GetString(Text.Encoding.Default.GetBytes(sBefore)), TreeText())
+        TestData.Exec(IO.Path.Combine(sDir, "IndexTbl_P.mdb"), "DELETE FROM TestLogIndex")
+        IO.File.WriteAllLines(sFile, IO.File.ReadAllLines(sFile, Text.Encoding.Default).Select(Function(l) l.Replace("P0", "K0")), Text.Encoding.Default)
+        Assert.Equal("科目が異なる履歴データです。", Inport_His_CSV(sFile))
+        Assert.Empty(SetNames())
+        Assert.Equal("", Run("ExportResult", sFile))
+        Dim sRet As String = Nothing
+        Dim sBox As String = MessageBoxes.Answer(Sub() sRet = Inport_His_CSV(sFile))
+        Assert.StartsWith("Xam12PS|エラー：13", sBox)
+        Assert.StartsWith("91:", sRet)
+        Assert.Empty(SetNames())
+    End Sub
+
+    ' One history row as the make-test wizard writes it, made on 2012/04/05.
+    Private Sub AddHistory(ByVal iKey As Integer, ByVal iID As Integer, ByVal sCode As String, ByVal sMemo As String)
+        Dim h As New HISTORYINDEX With {.iTestKey = iKey, .iTestID = iID, .dateDate = #4/5/2012 10:30:00 AM#, .sFileNo = sCode,
+            .sNendoCode = "2012", .sDaigakumei = "東都大学", .sNitteiHoushiki = "前期日程", .sGakubuGakka = "理学部",
+            .iMondaiNo = Val("&H" & sCode.Substring(6)), .sFindItems = " ", .sMemo = sMemo, .sDaimonNo = sCode,
+            .sKousyuName = "国立", .sPrefName = "東京", .sCommonNo = "", .sSetName = CStr(iID)}
+        Assert.Equal("", AddTestLogIndex(h, ""))
+    End Sub
+
+    ' Picks a history node as a click on it does.
+    Private Sub Pick(ByVal n As TreeNode)
+        GetType(frmMain).GetField("pv_TvnSelectedNode", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, n)
+        GetType(frmMain).GetField("pv_sTvFullPath", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, n.FullPath)
+    End Sub
+
+    Private Function TreeText(Optional ByVal nodes As TreeNodeCollection = Nothing) As String
+        If nodes Is Nothing Then nodes = CType(Ctl("tvHistory"), TreeView).Nodes
+        Return String.Join(",", nodes.Cast(Of TreeNode)().Select(Function(n) n.Text & If(n.Nodes.Count > 0, "(" & TreeText(n.Nodes) & ")", "")))
+    End Function
+
+    Private Function SetNames() As String()
+        Dim names As New List(Of String)
+        Using c As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & IO.Path.Combine(sDir, "IndexTbl_P.mdb"))
+            c.Open()
+            Using r As Mono.Data.Sqlite.SqliteDataReader = New Mono.Data.Sqlite.SqliteCommand("SELECT SetName FROM TestLogIndex ORDER BY TestKey", c).ExecuteReader()
+                While r.Read() : names.Add(r.GetString(0)) : End While
+            End Using
+        End Using
+        Return names.ToArray()
+    End Function
 End Class
