@@ -14,6 +14,15 @@ Namespace Global.DataGridExLib
             sLastMember = DataMember
             MyBase.OnDataSourceChanged(e)
         End Sub
+
+        ' Mono's DataGrid ends the current edit through a list manager it may not have (no data
+        ' source): leaving such a grid, e.g. by clicking the history tree, killed the program.
+        Protected Overrides Sub OnLeave(ByVal e As EventArgs)
+            Try
+                MyBase.OnLeave(e)
+            Catch ex As NullReferenceException When ListManager Is Nothing
+            End Try
+        End Sub
     End Class
 End Namespace
 
