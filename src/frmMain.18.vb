@@ -264,7 +264,8 @@ Partial Public Class frmMain
             iCurCol = htThisTest.Column
             If e.Button = MouseButtons.Left Then
                 'ヘッダー以外で左ボタンが押された時、単行チェック
-                If iCurRow < 0 Then
+                ' A press on the header or a blank part (row -1) starts no swap either.
+                If iCurRow < 0 Or pv_iWelMouseDownRow < 0 Then
                     'ブランク部で左ボタンが押された時、何もしない
                 Else
                     ' If the button is released on a different row from the one pressed, the two

@@ -444,8 +444,9 @@ Public Class frmMakeTestWiz
                             Try
                                 ' With AllDialogs the shell shows its own progress and overwrite
                                 ' dialogs. A cancel or a copy error is ignored and the next file
-                                ' is tried.
-                                My.Computer.FileSystem.CopyFile( _
+                                ' is tried. FileIO.FileSystem is called directly: Mono's
+                                ' My.Computer.FileSystem.CopyFile with these options fails.
+                                FileIO.FileSystem.CopyFile( _
                                             AddFileName, _
                                              strctMySubject.sInitTempDir & "\word\" & System.IO.Path.GetFileName(AddFileName), _
                                               Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, _
@@ -458,7 +459,7 @@ Public Class frmMakeTestWiz
                     Case ".jtt", ".jttc"
                         If strctMySubject.sInitWpApp.ToLower = "ichitaro" Then
                             Try
-                                My.Computer.FileSystem.CopyFile( _
+                                FileIO.FileSystem.CopyFile( _
                                             AddFileName, _
                                              strctMySubject.sInitTempDir & "\ICHITARO\" & System.IO.Path.GetFileName(AddFileName), _
                                               Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, _

@@ -4,8 +4,8 @@
 # It writes the HKLM values the program reads (InstallDir = the build output, DatabaseDir,
 # TempDir, DataDir12, SourceDir) through XamRegTool.exe, makes the three database files from
 # src/Schema.sql, the data and template folders (each spelling the code uses resolves) and blank
-# templates named as pv_csSystemTemplate. It makes no key and no install date: the licence and
-# trial checks stay as they are.
+# templates named as pv_csSystemTemplate, with blank preview pictures. It makes no key and no
+# install date: the licence and trial checks stay as they are.
 set -euo pipefail
 ROOT=$(cd "$(dirname "$0")/.." && pwd)
 BIN=${XAM_BIN:-$ROOT/src/bin/Debug/net48}
@@ -26,10 +26,14 @@ for y in $(seq 2000 2012); do
   sqlite3 "$DIR/Database/IndexTbl_P.mdb" "INSERT INTO YearSelect VALUES ($y, 0);"
 done
 
+# blank templates, with the blank preview pictures the make-test wizard shows (カスタム設定.bmp for any other)
+BMP=Qk06AAAAAAAAADYAAAAoAAAAAQAAAAEAAAABABgAAAAAAAQAAAATCwAAEwsAAAAAAAAAAAAA////AA==
 for t in A4横段組 A4縦 A4縦段組 B4横 B4横段組 B4縦 B4縦段組 B5横 B5縦 B5縦-無地; do
   : > "$DIR/Template/Word/$t.dot"
   : > "$DIR/Template/ICHITARO/$t.jtt"
+  echo $BMP | base64 -d > "$DIR/Template/$t.BMP"
 done
+echo $BMP | base64 -d > "$DIR/Template/カスタム設定.bmp"
 
 REG=$(mktemp)
 key='LANRILOR\XAM2012\Physics'

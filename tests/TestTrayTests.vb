@@ -120,7 +120,8 @@ Public Class TestTrayTests
     End Function
 
     ' J11: checked rows go into the tray (unedited and file-less ones are refused with one
-    ' message), a second put adds no duplicate, and 下へ moves the current row down.
+    ' message), a second put adds no duplicate, 下へ moves the current row down, and a drag from
+    ' the header moves nothing.
     <Fact>
     Public Sub CheckedRowsGoIntoTheTrayWithRefusalsAndReorder()
         Check("N001P01", "N001P02", "N001P03", "M002P01", "M002P02")
@@ -134,16 +135,27 @@ Public Class TestTrayTests
         Grid("dgWel").CurrentRowIndex = 0
         Press("btnDown_Click")
         Assert.Equal({"N001P02", "N001P01", "M002P01"}, Codes("dgWel"))
+        ' A drag that starts on the header (row -1) and ends on a row moves nothing.
+        GetType(frmMain).GetField("pv_iWelMouseDownRow", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, -1)
+        Dim rc As Drawing.Rectangle = Grid("dgWel").GetCellBounds(1, 1)
+        Assert.Empty(WhileAnswering(Sub() Run("dgWel_MouseUp", Grid("dgWel"), New MouseEventArgs(MouseButtons.Left, 1, rc.X + 2, rc.Y + 2, 0)), AddressOf Describe))
+        Assert.Equal({"N001P02", "N001P01", "M002P01"}, Codes("dgWel"))
     End Sub
-    ' J12: テスト作成 from the three tray rows, through 作成 and the wizard's own button, in each
-    ' order mode (講語別, 別々, 問題のみ, 解答のみ): one document with each part under its heading and
-    ' info line, in order; each made test adds one history set of three rows.
+    ' J12: an empty tray or one with no row checked is refused; テスト作成 from the three tray
+    ' rows, through 作成 and the wizard's own button, in each order mode (講語別, 別々, 問題のみ,
+    ' 解答のみ) in Word and Ichitaro: one document with each part under its heading and info line,
+    ' in order; each made test adds one history set of three rows.
     <Theory>
     <InlineData("word", "B5縦-無地.dot")>
     <InlineData("Ichitaro", "B5縦-無地.jtt")>
     Public Sub MakeTestAssemblesThePartsInEachOrderAndRecordsTheHistory(ByVal sWp As String, ByVal sTemplate As String)
+        Assert.Contains("作成する問題をテストトレイに追加してください。", WhileAnswering(Sub() Press("btnMakeTest_Click"), AddressOf Describe).Single())
         Check("N001P01", "N001P02", "M002P01", "M002P02")
         WhileAnswering(Sub() Press("btnPutTray_Click"), AddressOf Describe)
+        Dim tray As DataTable = CType(Grid("dgWel").DataSource, DataSet).Tables(Grid("dgWel").DataMember)
+        For Each r As DataRow In tray.Rows : r(0) = False : Next
+        Assert.Contains("チェックが１つもつけられていません。", WhileAnswering(Sub() Press("btnMakeTest_Click"), AddressOf Describe).Single())
+        For Each r As DataRow In tray.Rows : r(0) = True : Next
         Dim codes = {"N001P01", "N001P02", "M002P01"}
         Dim info = {"2012 東都大学 2/25 理学部", "2012 東都大学 2/25 理学部", "2011 浪速大学 1/20 工学部"}
         Dim q = Enumerable.Range(0, 3).Select(Function(i) pv_csBookMarkDocA(i) & "<" & codes(i) & "> " & info(i) & " " & vbCrLf & "問" & codes(i)).ToArray()
@@ -171,6 +183,21 @@ Public Class TestTrayTests
         Next
         Assert.Equal("1N001P01 1N001P02 1M002P01 2N001P01 2N001P02 2M002P01 3N001P01 3N001P02 3M002P01 4N001P01 4N001P02 4M002P01",
                      String.Join(" ", Values("SELECT TestID || FileNo FROM TestLogIndex ORDER BY TestKey")))
+    End Sub
+
+    ' J12: a template dropped on the wizard's list is copied into the template folder and listed,
+    ' and the default template stays selected.
+    <Fact>
+    Public Sub TemplateDroppedOnTheWizardIsCopiedAndListed()
+        Dim sMine As String = IO.Path.Combine(sDir, "自作.dot")
+        IO.File.WriteAllText(sMine, "")
+        Using w As New frmMakeTestWiz
+            Dim data As New DataObject(DataFormats.FileDrop, New String() {sMine})
+            GetType(frmMakeTestWiz).GetMethod("lboxSelectFormat_DragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w, {w.lboxSelectFormat, New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+            Assert.True(IO.File.Exists(IO.Path.Combine(sDir, "Template", "word", "自作.dot")))
+            Assert.Equal({"B5縦-無地.dot", "自作.dot"}, w.lboxSelectFormat.Items.Cast(Of String)().OrderBy(Function(x) x).ToArray())
+            Assert.Equal("B5縦-無地.dot", w.lboxSelectFormat.SelectedItem)
+        End Using
     End Sub
 
     ' J13: rows written as the wizard writes them show as date → set → question in the history
