@@ -5,14 +5,32 @@ Namespace Global.DataGridExLib
         Inherits System.Windows.Forms.DataGrid
         Private oLastSource As Object
         Private sLastMember As String = ""
+        Private bRebinding As Boolean
+        Private WithEvents oTable As System.Data.DataTable
 
         ' Mono's DataGrid raises DataSourceChanged whenever its BindingContext changes, even with
         ' no data source; the control raises it only when the source or member really changes.
         Protected Overrides Sub OnDataSourceChanged(ByVal e As EventArgs)
-            If DataSource Is oLastSource AndAlso DataMember = sLastMember Then Return
+            If bRebinding OrElse (DataSource Is oLastSource AndAlso DataMember = sLastMember) Then Return
             oLastSource = DataSource
             sLastMember = DataMember
+            If TypeOf DataSource Is System.Data.DataSet Then oTable = CType(DataSource, System.Data.DataSet).Tables(DataMember)
             MyBase.OnDataSourceChanged(e)
+        End Sub
+
+        ' Mono's read-only DataGrid fails on the first row added to an empty bound table (its
+        ' position handler asks for the bounds of a row it has not made) and never shows it, as
+        ' with the test tray; binding the same table again shows the rows.
+        Private Sub oTable_RowChanged(ByVal sender As Object, ByVal e As System.Data.DataRowChangeEventArgs) Handles oTable.RowChanged
+            If e.Action <> System.Data.DataRowAction.Add OrElse Not [ReadOnly] OrElse VisibleRowCount > 0 OrElse Not IsHandleCreated Then Return
+            BeginInvoke(New MethodInvoker(Sub()
+                                              Dim oSource As Object = DataSource
+                                              Dim sMember As String = DataMember
+                                              bRebinding = True
+                                              SetDataBinding(Nothing, "")
+                                              SetDataBinding(oSource, sMember)
+                                              bRebinding = False
+                                          End Sub))
         End Sub
 
         ' Mono's DataGrid ends the current edit through a list manager it may not have (no data
