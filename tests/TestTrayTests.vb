@@ -144,7 +144,7 @@ Public Class TestTrayTests
     ' J12: an empty tray or one with no row checked is refused; テスト作成 from the three tray
     ' rows, through 作成 and the wizard's own button, in each order mode (講語別, 別々, 問題のみ,
     ' 解答のみ) in Word and Ichitaro: one document with each part under its heading and info line,
-    ' in order; each made test adds one history set of three rows.
+    ' in the wizard's row order (a drag reorders it); each made test adds one history set.
     <Theory>
     <InlineData("word", "B5縦-無地.dot")>
     <InlineData("Ichitaro", "B5縦-無地.jtt")>
@@ -158,15 +158,24 @@ Public Class TestTrayTests
         For Each r As DataRow In tray.Rows : r(0) = True : Next
         Dim codes = {"N001P01", "N001P02", "M002P01"}
         Dim info = {"2012 東都大学 2/25 理学部", "2012 東都大学 2/25 理学部", "2011 浪速大学 1/20 工学部"}
-        Dim q = Enumerable.Range(0, 3).Select(Function(i) pv_csBookMarkDocA(i) & "<" & codes(i) & "> " & info(i) & " " & vbCrLf & "問" & codes(i)).ToArray()
-        Dim a = Enumerable.Range(0, 3).Select(Function(i) pv_csBookMarkAnsA(i) & "<" & codes(i) & "> " & info(i) & " " & vbCrLf & "答" & codes(i)).ToArray()
-        Dim expected = {q.Concat(a), Enumerable.Range(0, 3).SelectMany(Function(i) {q(i), a(i)}), q, a}
+        ' The part at position iPos of question iCode: the heading follows the position.
+        Dim Part = Function(iPos As Integer, iCode As Integer, bAns As Boolean) If(bAns, pv_csBookMarkAnsA(iPos), pv_csBookMarkDocA(iPos)) & "<" & codes(iCode) & "> " & info(iCode) & " " & vbCrLf & If(bAns, "答", "問") & codes(iCode)
+        Dim q = Enumerable.Range(0, 3).Select(Function(i) Part(i, i, False)).ToArray()
+        Dim a = Enumerable.Range(0, 3).Select(Function(i) Part(i, i, True)).ToArray()
+        ' For 別々 the third row is first dragged to the top of the wizard's list.
+        Dim moved = {2, 0, 1}
+        Dim expected = {q.Concat(a), Enumerable.Range(0, 3).SelectMany(Function(i) {Part(i, moved(i), False), Part(i, moved(i), True)}), q, a}
         strctMySubject.sInitWpApp = sWp : strctMySubject.sDefTemplate = sTemplate
         For iOrder As Integer = 0 To 3
             strctMySubject.iTestMakeOrder = iOrder
             Dim msgs = WhileAnswering(Sub() Press("btnMakeTest_Click"),
                                       Function(fm)
                                           If Not TypeOf fm Is frmMakeTestWiz Then Return Describe(fm)
+                                          Dim g As DataGrid = CType(fm, frmMakeTestWiz).dgMakeTest
+                                          For Each drag In If(iOrder = 1, {Tuple.Create("dgMakeTest_MouseDown", 2), Tuple.Create("dgMakeTest_MouseUp", 0)}, {})
+                                              Dim rc As Drawing.Rectangle = g.GetCellBounds(drag.Item2, 1)
+                                              GetType(frmMakeTestWiz).GetMethod(drag.Item1, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fm, {g, New MouseEventArgs(MouseButtons.Left, 1, rc.X + 2, rc.Y + 2, 0)})
+                                          Next
                                           GetType(frmMakeTestWiz).GetMethod("btnMakeTest_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fm, {Nothing, EventArgs.Empty})
                                           Return Describe(fm)
                                       End Function)
@@ -181,7 +190,7 @@ Public Class TestTrayTests
             Next
             If iOrder >= 2 Then Assert.DoesNotContain(If(iOrder = 2, "答", "問"), sDoc)
         Next
-        Assert.Equal("1N001P01 1N001P02 1M002P01 2N001P01 2N001P02 2M002P01 3N001P01 3N001P02 3M002P01 4N001P01 4N001P02 4M002P01",
+        Assert.Equal("1N001P01 1N001P02 1M002P01 2M002P01 2N001P01 2N001P02 3N001P01 3N001P02 3M002P01 4N001P01 4N001P02 4M002P01",
                      String.Join(" ", Values("SELECT TestID || FileNo FROM TestLogIndex ORDER BY TestKey")))
     End Sub
 
