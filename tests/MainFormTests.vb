@@ -5,8 +5,8 @@ Imports DataGridExLib
 ' J4–J9, J20: the main window's search, tree, result grid, preview and edit jobs, each driven
 ' through its own handlers on a database with questions (the form is made but not shown).
 Public Class MainFormTests
+    Inherits MainWindowTest
     Private ReadOnly sDir As String
-    Private ReadOnly f As frmMain
 
     Public Sub New()
         sDir = TestData.NewDatabase()
@@ -17,37 +17,8 @@ Public Class MainFormTests
         TestData.SelectYears(2011, 2012)
         strctMySubject.sZenbunKensakuPreView = "normal"
         strctMySubject.sDataDir(12) = IO.Path.Combine(sDir, "Data12")
-        f = New frmMain
-        ' The grids set their current cell only once they have a window handle (as when shown).
-        Dim h As IntPtr = Grid().Handle
-        h = Grid("dgWel").Handle
-        Run("SetDataGrid1") : Run("SetDataGrid2") : Run("InitSearchTree")
-        Run("SetKeitouWord") : Run("SetGyouWord") : Run("SetChiikiWord")
-        InitSQL()
-        GetRecords(Grid())
+        OpenMainWindow("SetKeitouWord", "SetGyouWord", "SetChiikiWord")
     End Sub
-
-    Private Function Run(ByVal sName As String, ByVal ParamArray args() As Object) As Object
-        Return GetType(frmMain).GetMethod(sName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(f, args)
-    End Function
-
-    Private Sub Press(ByVal sHandler As String)
-        Run(sHandler, Nothing, EventArgs.Empty)
-    End Sub
-
-    Private Function Ctl(ByVal sName As String) As Object
-        Return GetType(frmMain).GetProperty(sName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(f)
-    End Function
-
-    Private Function Grid(Optional ByVal sName As String = "dgResult") As clsDataGridEx
-        Return CType(Ctl(sName), clsDataGridEx)
-    End Function
-
-    Private Function Codes() As String()
-        Dim g As clsDataGridEx = Grid()
-        Dim dt As DataTable = CType(g.DataSource, DataSet).Tables(g.DataMember)
-        Return dt.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("問題ｺｰﾄﾞ"))).ToArray()
-    End Function
 
     Private Function Tree() As String
         Return CStr(Run("GetSearchTreeJK"))

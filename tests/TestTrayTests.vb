@@ -7,9 +7,9 @@ Imports DataGridExLib
 ' Questions N001P01, N001P02 (2012) and M002P01 (2011) have Word and Ichitaro files; M002P02 has none and
 ' N001P03 is not edited.
 Public Class TestTrayTests
+    Inherits MainWindowTest
     Private ReadOnly sDir As String
     Private ReadOnly sOut As String
-    Private ReadOnly f As frmMain
 
     Public Sub New()
         sDir = TestData.NewDatabase()
@@ -45,35 +45,8 @@ Public Class TestTrayTests
         End With
         sOut = IO.Path.Combine(sDir, "out")
         Environment.SetEnvironmentVariable("XAM_WP_OUT", sOut)
-        f = New frmMain
-        Dim h As IntPtr = Grid().Handle
-        h = Grid("dgWel").Handle
-        Run("SetDataGrid1") : Run("SetDataGrid2") : Run("InitSearchTree") : Run("Set_Hensyu_Exist_String")
-        InitSQL()
-        GetRecords(Grid())
+        OpenMainWindow("Set_Hensyu_Exist_String")
     End Sub
-
-    Private Function Run(ByVal sName As String, ByVal ParamArray args() As Object) As Object
-        Return GetType(frmMain).GetMethod(sName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(f, args)
-    End Function
-
-    Private Sub Press(ByVal sHandler As String)
-        Run(sHandler, Nothing, EventArgs.Empty)
-    End Sub
-
-    Private Function Ctl(ByVal sName As String) As Object
-        Return GetType(frmMain).GetProperty(sName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(f)
-    End Function
-
-    Private Function Grid(Optional ByVal sName As String = "dgResult") As clsDataGridEx
-        Return CType(Ctl(sName), clsDataGridEx)
-    End Function
-
-    Private Function Codes(Optional ByVal sName As String = "dgResult") As String()
-        Dim g As clsDataGridEx = Grid(sName)
-        Dim dt As DataTable = CType(g.DataSource, DataSet).Tables(g.DataMember)
-        Return dt.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("問題ｺｰﾄﾞ"))).ToArray()
-    End Function
 
     Private Sub Check(ByVal ParamArray sCodes() As String)
         Dim g As clsDataGridEx = Grid()
