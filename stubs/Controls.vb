@@ -16,11 +16,23 @@ Namespace Global.DataGridExLib
         End Sub
 
         ' Mono's DataGrid ends the current edit through a list manager it may not have (no data
-        ' source): leaving such a grid, e.g. by clicking the history tree, killed the program.
+        ' source): leaving such a grid, e.g. by clicking the history tree, killed the program. An
+        ' empty grid entered (see OnEnter) ends that edit on a row it does not have.
         Protected Overrides Sub OnLeave(ByVal e As EventArgs)
             Try
                 MyBase.OnLeave(e)
             Catch ex As NullReferenceException When ListManager Is Nothing
+            Catch ex As IndexOutOfRangeException When ListManager Is Nothing OrElse ListManager.Count = 0
+            End Try
+        End Sub
+
+        ' Mono's DataGrid starts editing the current cell on Enter and looks up the bounds of a row
+        ' that an empty grid does not have (.NET's DataGrid does not throw there): a click into an empty
+        ' result grid killed the program.
+        Protected Overrides Sub OnEnter(ByVal e As EventArgs)
+            Try
+                MyBase.OnEnter(e)
+            Catch ex As IndexOutOfRangeException When ListManager Is Nothing OrElse ListManager.Count = 0
             End Try
         End Sub
     End Class
