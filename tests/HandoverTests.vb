@@ -26,6 +26,7 @@ Public Class HandoverTests
     ' file can be opened, so the manuals here are scripts that log their own name.
     <Fact>
     Public Sub PdfManualOpensTheNewestThatExists()
+        TestData.NewDatabase()      ' the main window reads its keywords from it when made
         Dim sLog As String = IO.Path.GetTempFileName()
         Dim files() As String = {"ManualXam10.pdf", "ManualXam08.pdf"}.Select(Function(s) IO.Path.Combine(Application.StartupPath, s)).ToArray()
         Try
