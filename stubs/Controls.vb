@@ -45,8 +45,8 @@ Namespace Global.DataGridExLib
         End Sub
 
         ' Mono's DataGrid starts editing the current cell on Enter and looks up the bounds of a row
-        ' that an empty grid does not have (.NET's DataGrid does not throw there): a click into the empty
-        ' test tray on the first start killed the program.
+        ' that an empty grid does not have (.NET's DataGrid does not throw there): a click into the
+        ' empty test tray on the first start killed the program.
         Protected Overrides Sub OnEnter(ByVal e As EventArgs)
             Try
                 MyBase.OnEnter(e)

@@ -2,10 +2,10 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports DataGridExLib
 
-' J11–J13: the test tray, making a test through the wizard and the Word stand-in, and the test
-' history, each driven through the main window's own handlers (the form is made but not shown).
-' Questions N001P01, N001P02 (2012) and M002P01 (2011) have Word and Ichitaro files; M002P02 has none and
-' N001P03 is not edited.
+' J11–J13: the test tray, making a test through the wizard and the word-processor stand-ins, and
+' the test history, each driven through the main window's own handlers (the form is made but not
+' shown). Questions N001P01, N001P02 (2012) and M002P01 (2011) have Word and Ichitaro files;
+' M002P02 has none and N001P03 is not edited.
 Public Class TestTrayTests
     Inherits MainWindowTest
     Private ReadOnly sDir As String
