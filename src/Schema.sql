@@ -21,7 +21,7 @@ CREATE TABLE MainIndex (
   UpdateDate   JETDATE,      -- Jet: DATETIME; stored as 'yyyy/MM/dd'
   UpdateVer    INT,
   CommonNo     TEXT(50) COLLATE NOCASE,
-  [新着]        TEXT(10),     -- placeholder; see 3.3 (unknown origin)
+  [新着]        TEXT(10),     -- selected by name in every search (mdlCommon.2.vb); nothing fills it
   CONSTRAINT PK_MainIndex PRIMARY KEY (FileID, DaimonID)
 );
 CREATE INDEX IX_MainIndex_DaimonNo  ON MainIndex (DaimonNo);
@@ -41,7 +41,7 @@ CREATE TABLE UnivIndex (
   UnivName   TEXT(255) COLLATE NOCASE,
   KousyuCode INT,
   AiueoCode  INT,
-  PrefCode   INT,            -- [inf] link to PrefIndex (may live on FileIndex instead)
+  PrefCode   INT,            -- joins PrefIndex in the saved search query below
   CONSTRAINT PK_UnivIndex PRIMARY KEY (UnivCode)
 );
 CREATE TABLE KousyuIndex (KousyuCode INT NOT NULL, KousyuName TEXT(50) COLLATE NOCASE,
@@ -97,7 +97,7 @@ CREATE TABLE TestLogIndex (      -- column ORDER matters (16 positional values)
 );
 CREATE TABLE YearSelect (
   [Year]   INT NOT NULL,
-  [Select] BIT NOT NULL DEFAULT 0,    -- must read back as Boolean (see 0.8)
+  [Select] BIT NOT NULL DEFAULT 0,    -- read as Boolean: .Item("Select") = True (mdlCommon.11.vb)
   CONSTRAINT PK_YearSelect PRIMARY KEY ([Year])
 );
 

@@ -57,8 +57,10 @@ Namespace Global.DataGridExLib
 End Namespace
 
 Namespace Global.SearchTreeLib
+    ' A grid of header links with no rows: it takes the grid stand-in's guards, since entering it
+    ' from the result grid killed the program the same way (see clsDataGridEx.OnEnter).
     Public Class SearchTree
-        Inherits System.Windows.Forms.DataGrid
+        Inherits DataGridExLib.clsDataGridEx
 
         Public Property HScrollBarVisible() As Boolean
             Get
@@ -84,16 +86,19 @@ Namespace Global.RichTextBoxExLib
         Public Property Keyword As String = ""
         Public Property AgreementWord As Boolean
 
-        ' Highlights every occurrence of Keyword; an empty Keyword clears the highlight.
+        ' Highlights every occurrence of Keyword; an empty Keyword clears the highlight. The
+        ' fore colour is set too: Mono stores SelectionBackColor but never paints it.
         Public Sub ShowKeyword()
             Dim iStart As Integer = SelectionStart
             SelectAll()
             SelectionBackColor = BackColor
+            SelectionColor = ForeColor
             If Keyword <> "" Then
                 Dim i As Integer = Text.IndexOf(Keyword, StringComparison.OrdinalIgnoreCase)
                 While i >= 0
                     [Select](i, Keyword.Length)
                     SelectionBackColor = Drawing.Color.Yellow
+                    SelectionColor = Drawing.Color.Red
                     i = Text.IndexOf(Keyword, i + Keyword.Length, StringComparison.OrdinalIgnoreCase)
                 End While
             End If

@@ -22,6 +22,21 @@ Public Class HandoverTests
         SetRegValue("WebUpdateTime", "")
     End Sub
 
+    ' J16: a year's data counts for the update only with a question file in its <kind>\N000
+    ' folder, on another drive than the source (CD) folder, compared by the first three letters.
+    <Fact>
+    Public Sub WebUpdateNeedsTheYearsQuestionsCopiedOffTheSource()
+        Dim sData As String = IO.Path.Combine(TestData.NewDatabase(), "Data12")
+        IO.Directory.CreateDirectory(IO.Path.Combine(sData, "WORD", "N000"))
+        strctMySubject.sDataDir(12) = sData : strctMySubject.sUpdateYear = "00000000"
+        strctMySubject.sSourceDir = "/media/cdrom"
+        Assert.False(SetYear_Of_Enabled())
+        IO.File.WriteAllText(IO.Path.Combine(sData, "WORD", "N000", "N000P01.doc"), "")
+        Assert.True(SetYear_Of_Enabled())
+        strctMySubject.sSourceDir = sData.Substring(0, 3) & "cdrom"
+        Assert.False(SetYear_Of_Enabled())
+    End Sub
+
     ' J18: the PDF manual opened is the newest one that exists. Under Mono only an executable
     ' file can be opened, so the manuals here are scripts that log their own name.
     <Fact>

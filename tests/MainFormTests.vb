@@ -195,6 +195,12 @@ Public Class MainFormTests
         Assert.Equal("N001P01 東都大学", Ctl("txtPreTitle").Text)
         Assert.Equal("小球を投げ上げる。", Ctl("rtxtKaniHyouji").Text)
         Assert.Equal("投げ", Ctl("rtxtKaniHyouji").Keyword)
+        Dim marked As New List(Of Integer)
+        For i As Integer = 0 To 8
+            Ctl("rtxtKaniHyouji").Select(i, 1)
+            If Ctl("rtxtKaniHyouji").SelectionColor = Drawing.Color.Red Then marked.Add(i)
+        Next
+        Assert.Equal({3, 4}, marked)
         Assert.Equal("定番", Ctl("txtMemo").Text)
         Assert.Equal("備考A", Ctl("txtBikou").Text)
         Assert.True(Ctl("btnDispText").Enabled)
