@@ -259,6 +259,12 @@ Public Class frmInitSetUp
 
         ' 前の設定へ移行
         pv_iPanelNum -= 1
+        ' WEBアップデート機能はユーザーレベルがadmin以外には実装しない
+        If strctMySubject.sUserLevel.ToLower <> "admin" Then
+            If pv_iPanelNum = 5 Then
+                pv_iPanelNum -= 1
+            End If
+        End If
 		Call PanelControl()
 	End Sub
 

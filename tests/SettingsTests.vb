@@ -138,6 +138,13 @@ Public Class SettingsTests
             Assert.True(f.rdoPreDspOFF.Checked)
             Assert.True(f.rdoUpdateManual.Checked)
             Assert.Equal("proxy.example", f.txtProxyURL.Text)
+            ' A user who is not admin never gets the web-update page, going back from the end
+            ' either.
+            f.Show()
+            For i As Integer = 1 To 4 : f.btnForward.PerformClick() : Next
+            Assert.True(f.Panel_6.Visible)
+            f.btnBack.PerformClick()
+            Assert.True(f.Panel_4.Visible)
         End Using
     End Sub
 
