@@ -64,6 +64,9 @@ Public Class clsBoot
         Catch eMutex As System.ApplicationException
             MsgBox("データベース再構築プログラムの起動中はデータベース再構築を行うことができません。", MsgBoxStyle.Critical, "エラー")
             Exit Sub
+        Catch eAccess As System.UnauthorizedAccessException
+            MsgBox("データベース再構築プログラムの起動中はデータベース再構築を行うことができません。", MsgBoxStyle.Critical, "エラー")
+            Exit Sub
         End Try
         ' WaitOne(0) returns at once; getting the mutex means no rebuild holds it, so it is
         ' released right away because it is only a probe.
@@ -80,6 +83,9 @@ Public Class clsBoot
         Try
             UD_mutex = New System.Threading.Mutex(False, "Global\WebUpdate")
         Catch eMutex As System.ApplicationException
+            MsgBox("Webアップデートの起動中はデータベース再構築を行うことができません。", MsgBoxStyle.Critical, "エラー")
+            Exit Sub
+        Catch eAccess As System.UnauthorizedAccessException
             MsgBox("Webアップデートの起動中はデータベース再構築を行うことができません。", MsgBoxStyle.Critical, "エラー")
             Exit Sub
         End Try
@@ -99,6 +105,9 @@ Public Class clsBoot
             ' ends, which keeps a second instance out.
             mutexObject = New System.Threading.Mutex(False, str_mutexName)
         Catch eMutex As System.ApplicationException
+            MsgBox("Xam2012" & strctMySubject.sSubjectNameJP & "は２つ同時には起動できません。", MsgBoxStyle.Critical, "エラー")
+            Exit Sub
+        Catch eAccess As System.UnauthorizedAccessException
             MsgBox("Xam2012" & strctMySubject.sSubjectNameJP & "は２つ同時には起動できません。", MsgBoxStyle.Critical, "エラー")
             Exit Sub
         End Try
