@@ -178,13 +178,11 @@ Partial Public Class frmMain
                 cmdFile = System.Windows.Forms.Application.StartupPath & "\getdnfwv.cmd"
                 ' Each Using block has closed the file before the script starts. WaitForExit keeps
                 ' the next section from being appended while the script is still writing.
-                Procx = System.Diagnostics.Process.Start(cmdFile, ">> """ & FILE_NAME & """")
-                Procx.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
+                Procx = System.Diagnostics.Process.Start(New System.Diagnostics.ProcessStartInfo(cmdFile, ">> """ & FILE_NAME & """") With {.WindowStyle = ProcessWindowStyle.Hidden})
                 Procx.WaitForExit()
 
                 cmdFile = System.Windows.Forms.Application.StartupPath & "\getiev.cmd"
-                Procx = System.Diagnostics.Process.Start(cmdFile, ">> """ & FILE_NAME & """")
-                Procx.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
+                Procx = System.Diagnostics.Process.Start(New System.Diagnostics.ProcessStartInfo(cmdFile, ">> """ & FILE_NAME & """") With {.WindowStyle = ProcessWindowStyle.Hidden})
                 Procx.WaitForExit()
                 '-------------------
 
@@ -298,8 +296,7 @@ Partial Public Class frmMain
                 Else
                     cmdFile = System.Windows.Forms.Application.StartupPath & "\getreg.cmd"
                 End If
-                Procx = System.Diagnostics.Process.Start(cmdFile, ">> """ & FILE_NAME & """")
-                Procx.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
+                Procx = System.Diagnostics.Process.Start(New System.Diagnostics.ProcessStartInfo(cmdFile, ">> """ & FILE_NAME & """") With {.WindowStyle = ProcessWindowStyle.Hidden})
                 Procx.WaitForExit()
 
                 ' The wait cursor is reset here and in both Catch blocks, so it does not stay
