@@ -81,6 +81,7 @@ Partial Public Class frmMain
                         Catch ex As Exception
                             '問題が見つからないか、Wordの書式の都合で検索できなかった場合
                             .ActiveWindow.Close()
+                            .Visible = True
                             oWpApp = Nothing
                             MessageBox.Show("ブックマークが見つかりません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Exit Function
@@ -198,6 +199,7 @@ Partial Public Class frmMain
                         Catch ex As Exception
                             '問題が見つからない場合
                             .TaroLibrary.Quit()
+                            .Visible = True
                             oWpApp = Nothing
                             MessageBox.Show("ブックマークが見つかりません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Exit Function
