@@ -37,6 +37,7 @@ Partial Public Class frmMain
         ' The message appears only when building a document; an existence check needs no template.
         If System.IO.File.Exists(sFileName) = False AndAlso bExistCheck = False Then
             MessageBox.Show("指定されたファイルが存在しません。" & vbCrLf & "File Name :" & sFileName, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
         End If
 
         If bExistCheck = True Then
@@ -79,128 +80,134 @@ Partial Public Class frmMain
 
                 If strctMySubject.sInitWpApp.ToLower = "word" Then
                     o_App = CreateObject("Word.Application")
-                    ' The template is added as a new document, and that document receives
-                    ' everything pasted below.
-                    o_App.Documents.Add(sFileName)             'テンプレートファイルを読み込み
-                    If 15 <= o_App.Version Then 'word2013以降
-                        o_App.ActiveWindow.View.ReadingLayout = False
-                    End If
-
-                    '問題データ作成
-                    o_App.Selection.InsertAfter(sInfo)                 '対象問題データを示すためのタイトル
-                    For i = 0 To iCnt - 1
-                        ' A non-empty common number whose file exists replaces the matched file.
-                        ' Otherwise the matched file itself is read.
-                        sCommonNo = GetDaimonToCommon(sWork(i).Substring(0, 7))
-                        sReadFile = ""
-                        If "" <> sCommonNo Then
-                            sReadFile = strctMySubject.sDataDir(iYear - 2000) & sWkDir & sCommonNo.Substring(0, 4) & "\" & sCommonNo & sExt
-                            If Dir(sReadFile, vbNormal) = "" Then
-                                sReadFile = ""
-                            End If
-                        End If
-                        If "" = sReadFile Then
-                            sReadFile = strctMySubject.sDataDir(iYear - 2000) & sWkDir & sDaimonNo.Substring(0, 4) & "\" & sWork(i)
-                        End If
-                        o_App.Documents.Open(sReadFile)
-
-
-                        ' This is repeated after each Open because every opened file gets its own
-                        ' window.
+                    Try
+                        ' The template is added as a new document, and that document receives
+                        ' everything pasted below.
+                        o_App.Documents.Add(sFileName)             'テンプレートファイルを読み込み
                         If 15 <= o_App.Version Then 'word2013以降
                             o_App.ActiveWindow.View.ReadingLayout = False
                         End If
 
-                        ' Selects from the bookmark to the end of the story (EndKey 6), so
-                        ' everything after the bookmark is copied.
-                        o_App.Selection.Goto(-1, , , pv_csBookMark_2004(0))
-                        iTop = o_App.Selection.Start
-                        o_App.Selection.EndKey(6)
-                        iBottom = o_App.Selection.Start
-                        o_App.Selection.SetRange(iTop, iBottom)
-
-                        o_App.Selection.Copy()
-                        ' Closing the source window makes the new document active again. The paste
-                        ' then goes to its end (EndKey 6, Collapse 0).
-                        o_App.ActiveWindow.Close()          'Copyしたファイルを閉じる(Close)
-                        o_App.Selection.EndKey(6)
-                        o_App.Selection.Collapse(0)
-                        o_App.Selection.InsertAfter(vbCrLf)
-                        o_App.Selection.Paste()
-
-                        ' Years before 2010 get one line break and no answer part.
-                        If 2010 > iYear Then
-                            o_App.Selection.InsertAfter(vbCrLf)
-                        End If
-
-                        If 2010 <= iYear Then
-                            o_App.Selection.InsertAfter(vbCrLf)
-                            ' 2010以降でaファイル表示
+                        '問題データ作成
+                        o_App.Selection.InsertAfter(sInfo)                 '対象問題データを示すためのタイトル
+                        For i = 0 To iCnt - 1
+                            ' A non-empty common number whose file exists replaces the matched file.
+                            ' Otherwise the matched file itself is read.
+                            sCommonNo = GetDaimonToCommon(sWork(i).Substring(0, 7))
                             sReadFile = ""
                             If "" <> sCommonNo Then
-                                sReadFile = strctMySubject.sDataDir(iYear - 2000) & sWkDir & sCommonNo.Substring(0, 4) & "\" & sCommonNo & "a" & sExt
+                                sReadFile = strctMySubject.sDataDir(iYear - 2000) & sWkDir & sCommonNo.Substring(0, 4) & "\" & sCommonNo & sExt
                                 If Dir(sReadFile, vbNormal) = "" Then
                                     sReadFile = ""
                                 End If
                             End If
                             If "" = sReadFile Then
-                                ' Strips the 4-character extension and adds "a", so "1234561.DOC"
-                                ' becomes "1234561a.DOC".
-                                sReadFile = strctMySubject.sDataDir(iYear - 2000) & sWkDir & sDaimonNo.Substring(0, 4) & "\" & Strings.Left(sWork(i), sWork(i).Length - 4) & "a" & sExt
+                                sReadFile = strctMySubject.sDataDir(iYear - 2000) & sWkDir & sDaimonNo.Substring(0, 4) & "\" & sWork(i)
                             End If
-                            If (Dir(sReadFile, vbNormal) = "") Then
-                                ''問題文が無いという。
-                                o_App.Selection.InsertAfter(IIf(False, pv_csBookMarkAnsJ(Val("&H" & Mid(sWork(i), 7, 1)) - 1), pv_csBookMarkAnsA(Val("&H" & Mid(sWork(i), 7, 1)) - 1)) & "　" & vbCrLf)
-                                ' The heading is set in bold 14-point gothic, then the rest is
-                                ' switched back to 10.5-point Mincho before the "not recorded"
-                                ' text.
-                                o_App.Selection.Font.Name = "ＭＳ ゴシック"
-                                o_App.Selection.Font.Bold = True
-                                o_App.Selection.Font.Size = 14
-                                o_App.Selection.Collapse(0)
-                                o_App.Selection.InsertAfter("　　収録なし" & vbCrLf & vbCrLf)
+                            o_App.Documents.Open(sReadFile)
 
-                                o_App.Selection.Font.Name = "ＭＳ 明朝"
-                                o_App.Selection.Font.Bold = False
-                                o_App.Selection.Font.Size = 10.5
-                                o_App.Selection.Collapse(0)
 
-                                o_App.Selection.Font.Reset()
-                            Else
-                                ''問題文がある場合。
+                            ' This is repeated after each Open because every opened file gets its
+                            ' own window.
+                            If 15 <= o_App.Version Then 'word2013以降
+                                o_App.ActiveWindow.View.ReadingLayout = False
+                            End If
 
-                                '問題データ作成
-                                o_App.Documents.Open(sReadFile)
+                            ' Selects from the bookmark to the end of the story (EndKey 6), so
+                            ' everything after the bookmark is copied.
+                            o_App.Selection.Goto(-1, , , pv_csBookMark_2004(0))
+                            iTop = o_App.Selection.Start
+                            o_App.Selection.EndKey(6)
+                            iBottom = o_App.Selection.Start
+                            o_App.Selection.SetRange(iTop, iBottom)
 
-                                If 15 <= o_App.Version Then 'word2013以降
-                                    o_App.ActiveWindow.View.ReadingLayout = False
+                            o_App.Selection.Copy()
+                            ' Closing the source window makes the new document active again. The
+                            ' paste then goes to its end (EndKey 6, Collapse 0).
+                            o_App.ActiveWindow.Close()          'Copyしたファイルを閉じる(Close)
+                            o_App.Selection.EndKey(6)
+                            o_App.Selection.Collapse(0)
+                            o_App.Selection.InsertAfter(vbCrLf)
+                            o_App.Selection.Paste()
+
+                            ' Years before 2010 get one line break and no answer part.
+                            If 2010 > iYear Then
+                                o_App.Selection.InsertAfter(vbCrLf)
+                            End If
+
+                            If 2010 <= iYear Then
+                                o_App.Selection.InsertAfter(vbCrLf)
+                                ' 2010以降でaファイル表示
+                                sReadFile = ""
+                                If "" <> sCommonNo Then
+                                    sReadFile = strctMySubject.sDataDir(iYear - 2000) & sWkDir & sCommonNo.Substring(0, 4) & "\" & sCommonNo & "a" & sExt
+                                    If Dir(sReadFile, vbNormal) = "" Then
+                                        sReadFile = ""
+                                    End If
+                                End If
+                                If "" = sReadFile Then
+                                    ' Strips the 4-character extension and adds "a", so
+                                    ' "1234561.DOC" becomes "1234561a.DOC".
+                                    sReadFile = strctMySubject.sDataDir(iYear - 2000) & sWkDir & sDaimonNo.Substring(0, 4) & "\" & Strings.Left(sWork(i), sWork(i).Length - 4) & "a" & sExt
+                                End If
+                                If (Dir(sReadFile, vbNormal) = "") Then
+                                    ''問題文が無いという。
+                                    o_App.Selection.InsertAfter(IIf(False, pv_csBookMarkAnsJ(Val("&H" & Mid(sWork(i), 7, 1)) - 1), pv_csBookMarkAnsA(Val("&H" & Mid(sWork(i), 7, 1)) - 1)) & "　" & vbCrLf)
+                                    ' The heading is set in bold 14-point gothic, then the rest is
+                                    ' switched back to 10.5-point Mincho before the "not recorded"
+                                    ' text.
+                                    o_App.Selection.Font.Name = "ＭＳ ゴシック"
+                                    o_App.Selection.Font.Bold = True
+                                    o_App.Selection.Font.Size = 14
+                                    o_App.Selection.Collapse(0)
+                                    o_App.Selection.InsertAfter("　　収録なし" & vbCrLf & vbCrLf)
+
+                                    o_App.Selection.Font.Name = "ＭＳ 明朝"
+                                    o_App.Selection.Font.Bold = False
+                                    o_App.Selection.Font.Size = 10.5
+                                    o_App.Selection.Collapse(0)
+
+                                    o_App.Selection.Font.Reset()
+                                Else
+                                    ''問題文がある場合。
+
+                                    '問題データ作成
+                                    o_App.Documents.Open(sReadFile)
+
+                                    If 15 <= o_App.Version Then 'word2013以降
+                                        o_App.ActiveWindow.View.ReadingLayout = False
+                                    End If
+
+                                    o_App.Selection.Goto(-1, , , pv_csBookMark_2004(1))
+
+                                    iTop = o_App.Selection.Start
+                                    o_App.Selection.EndKey(6)
+                                    iBottom = o_App.Selection.Start
+                                    o_App.Selection.SetRange(iTop, iBottom)
+
+                                    o_App.Selection.Copy()
+                                    o_App.ActiveWindow.Close()          'Copyしたファイルを閉じる(Close)
+
+                                    o_App.Selection.EndKey(6)
+                                    o_App.Selection.Collapse(0)
+                                    o_App.Selection.InsertAfter(vbCrLf)
+                                    o_App.Selection.Paste()
+
+                                    o_App.Selection.InsertAfter(vbCrLf)
                                 End If
 
-                                o_App.Selection.Goto(-1, , , pv_csBookMark_2004(1))
-
-                                iTop = o_App.Selection.Start
-                                o_App.Selection.EndKey(6)
-                                iBottom = o_App.Selection.Start
-                                o_App.Selection.SetRange(iTop, iBottom)
-
-                                o_App.Selection.Copy()
-                                o_App.ActiveWindow.Close()          'Copyしたファイルを閉じる(Close)
-
-                                o_App.Selection.EndKey(6)
-                                o_App.Selection.Collapse(0)
-                                o_App.Selection.InsertAfter(vbCrLf)
-                                o_App.Selection.Paste()
-
-                                o_App.Selection.InsertAfter(vbCrLf)
                             End If
 
-                        End If
+                            o_App.Selection.Goto(3)
+                            ' Moves to the start of the document; the next file's paste moves to the
+                            ' end again.
+                            o_App.Selection.HomeKey(6)
+                        Next i
 
-                        o_App.Selection.Goto(3)
-                        ' Moves to the start of the document; the next file's paste moves to the
-                        ' end again.
-                        o_App.Selection.HomeKey(6)
-                    Next i
+                    Catch
+                        o_App.Quit(0)
+                        Throw
+                    End Try
 
                     o_App.Visible = True
                     o_App.Activate()
@@ -215,114 +222,120 @@ Partial Public Class frmMain
                     '*****************************************************
                     o_App = CreateObject("JXW.Application")
                     o_App.Visible = False
-                    ' The template is opened, and that document receives the pastes below.
-                    o_App.Documents.Open(sFileName)             '新規用テンプレートファイルを読み込み
+                    Try
+                        ' The template is opened, and that document receives the pastes below.
+                        o_App.Documents.Open(sFileName)             '新規用テンプレートファイルを読み込み
 
-                    '問題データ作成
-                    o_App.TaroLibrary.Insert(sInfo, 0)                 '対象問題データを示すためのタイトル
-                    o_App.TaroLibrary.Delete()
+                        '問題データ作成
+                        o_App.TaroLibrary.Insert(sInfo, 0)                 '対象問題データを示すためのタイトル
+                        o_App.TaroLibrary.Delete()
 
-                    For i = 0 To iCnt - 1
-                        sCommonNo = GetDaimonToCommon(sWork(i).Substring(0, 7))
-                        sReadFile = ""
-                        If "" <> sCommonNo Then
-                            sReadFile = strctMySubject.sDataDir(iYear - 2000) & sWkDir & sCommonNo.Substring(0, 4) & "\" & sCommonNo & sExt
-                            If Dir(sReadFile, vbNormal) = "" Then
-                                sReadFile = ""
-                            End If
-                        End If
-                        If "" = sReadFile Then
-                            sReadFile = strctMySubject.sDataDir(iYear - 2000) & sWkDir & sDaimonNo.Substring(0, 4) & "\" & sWork(i)
-                        End If
-                        o_App.Documents.Open(sReadFile, , , , , , , 3)
-
-                        o_App.TaroLibrary.JumpBookmark(pv_csBookMark_2004(0))    ''ブックマークに移動
-
-                        ''切り取り（選択範囲を設定する）
-                        '(2)開始
-                        o_App.TaroLibrary.RangeMode = 2
-                        ' The range runs from the bookmark to the start of the last line, so the
-                        ' source's last line is not copied, unlike in Word.
-                        o_App.TaroLibrary.RangeStart()  ''範囲選択開始
-
-                        '(3)終了
-                        o_App.TaroLibrary.JumpEnd()
-                        o_App.TaroLibrary.CursorUp()
-                        o_App.TaroLibrary.StartOfLine(1)  ''行頭
-
-                        o_App.TaroLibrary.RangeEnd()
-                        '(4)切りとり
-                        o_App.TaroLibrary.Clip()
-                        '(5)閉じる
-                        o_App.TaroLibrary.Quit()         '編集中のテキストを閉じる
-
-                        ' After Quit the merged document is current again, so the paste lands at
-                        ' its end.
-                        o_App.TaroLibrary.JumpEnd()
-                        o_App.TaroLibrary.Paste()
-
-                        If 2010 > iYear Then
-                            'コピー貼り付けでは改行されない
-                            o_App.TaroLibrary.InsertReturn()
-                        End If
-
-                        If 2010 <= iYear Then
-                            ' 2010以降でaファイル表示
+                        For i = 0 To iCnt - 1
+                            sCommonNo = GetDaimonToCommon(sWork(i).Substring(0, 7))
                             sReadFile = ""
                             If "" <> sCommonNo Then
-                                sReadFile = strctMySubject.sDataDir(iYear - 2000) & sWkDir & sCommonNo.Substring(0, 4) & "\" & sCommonNo & "a" & sExt
+                                sReadFile = strctMySubject.sDataDir(iYear - 2000) & sWkDir & sCommonNo.Substring(0, 4) & "\" & sCommonNo & sExt
                                 If Dir(sReadFile, vbNormal) = "" Then
                                     sReadFile = ""
                                 End If
                             End If
                             If "" = sReadFile Then
-                                sReadFile = strctMySubject.sDataDir(iYear - 2000) & sWkDir & sDaimonNo.Substring(0, 4) & "\" & Strings.Left(sWork(i), sWork(i).Length - 4) & "a" & sExt
+                                sReadFile = strctMySubject.sDataDir(iYear - 2000) & sWkDir & sDaimonNo.Substring(0, 4) & "\" & sWork(i)
+                            End If
+                            o_App.Documents.Open(sReadFile, , , , , , , 3)
+
+                            o_App.TaroLibrary.JumpBookmark(pv_csBookMark_2004(0))    ''ブックマークに移動
+
+                            ''切り取り（選択範囲を設定する）
+                            '(2)開始
+                            o_App.TaroLibrary.RangeMode = 2
+                            ' The range runs from the bookmark to the start of the last line, so the
+                            ' source's last line is not copied, unlike in Word.
+                            o_App.TaroLibrary.RangeStart()  ''範囲選択開始
+
+                            '(3)終了
+                            o_App.TaroLibrary.JumpEnd()
+                            o_App.TaroLibrary.CursorUp()
+                            o_App.TaroLibrary.StartOfLine(1)  ''行頭
+
+                            o_App.TaroLibrary.RangeEnd()
+                            '(4)切りとり
+                            o_App.TaroLibrary.Clip()
+                            '(5)閉じる
+                            o_App.TaroLibrary.Quit()         '編集中のテキストを閉じる
+
+                            ' After Quit the merged document is current again, so the paste lands at
+                            ' its end.
+                            o_App.TaroLibrary.JumpEnd()
+                            o_App.TaroLibrary.Paste()
+
+                            If 2010 > iYear Then
+                                'コピー貼り付けでは改行されない
+                                o_App.TaroLibrary.InsertReturn()
                             End If
 
-                            If (Dir(sReadFile) = "") Then
-                                ''問題文が無いという。
-                                o_App.TaroLibrary.InputFont("ＭＳ ゴシック")
-                                o_App.TaroLibrary.InputSizePoint(14)
-                                o_App.TaroLibrary.InputBold()
-                                ' Uses the same hex-based index into pv_csBookMarkAnsA as in Word.
-                                o_App.TaroLibrary.Insert(IIf(False, pv_csBookMarkAnsJ(Val("&H" & Mid(sWork(i), 7, 1)) - 1), pv_csBookMarkAnsA(Val("&H" & Mid(sWork(i), 7, 1)) - 1)) & "　" & vbCrLf)
-                                o_App.TaroLibrary.InputFont("ＭＳ 明朝")
-                                o_App.TaroLibrary.InputSizePoint(10.5)
-                                o_App.TaroLibrary.InputBold(0)
-                                o_App.TaroLibrary.Insert("　　収録なし" & vbCrLf & vbCrLf)
-                            Else
-                                ''問題文がある場合。
+                            If 2010 <= iYear Then
+                                ' 2010以降でaファイル表示
+                                sReadFile = ""
+                                If "" <> sCommonNo Then
+                                    sReadFile = strctMySubject.sDataDir(iYear - 2000) & sWkDir & sCommonNo.Substring(0, 4) & "\" & sCommonNo & "a" & sExt
+                                    If Dir(sReadFile, vbNormal) = "" Then
+                                        sReadFile = ""
+                                    End If
+                                End If
+                                If "" = sReadFile Then
+                                    sReadFile = strctMySubject.sDataDir(iYear - 2000) & sWkDir & sDaimonNo.Substring(0, 4) & "\" & Strings.Left(sWork(i), sWork(i).Length - 4) & "a" & sExt
+                                End If
 
-                                '問題データ作成
-                                '(1)ファイルオープン(Open)
-                                o_App.Documents.Open(sReadFile, , , , , , , 3) ''ファイル属性を"3"で常に開く（ない場合は自動作成のために）
-                                o_App.TaroLibrary.JumpBookmark(pv_csBookMark_2004(1))        ''問題ブックマークに移動
+                                If (Dir(sReadFile) = "") Then
+                                    ''問題文が無いという。
+                                    o_App.TaroLibrary.InputFont("ＭＳ ゴシック")
+                                    o_App.TaroLibrary.InputSizePoint(14)
+                                    o_App.TaroLibrary.InputBold()
+                                    ' Uses the same hex-based index into pv_csBookMarkAnsA as in
+                                    ' Word.
+                                    o_App.TaroLibrary.Insert(IIf(False, pv_csBookMarkAnsJ(Val("&H" & Mid(sWork(i), 7, 1)) - 1), pv_csBookMarkAnsA(Val("&H" & Mid(sWork(i), 7, 1)) - 1)) & "　" & vbCrLf)
+                                    o_App.TaroLibrary.InputFont("ＭＳ 明朝")
+                                    o_App.TaroLibrary.InputSizePoint(10.5)
+                                    o_App.TaroLibrary.InputBold(0)
+                                    o_App.TaroLibrary.Insert("　　収録なし" & vbCrLf & vbCrLf)
+                                Else
+                                    ''問題文がある場合。
 
-                                '(2)開始
-                                o_App.TaroLibrary.RangeMode = 2
-                                o_App.TaroLibrary.RangeStart()  ''範囲選択開始
+                                    '問題データ作成
+                                    '(1)ファイルオープン(Open)
+                                    o_App.Documents.Open(sReadFile, , , , , , , 3) ''ファイル属性を"3"で常に開く（ない場合は自動作成のために）
+                                    o_App.TaroLibrary.JumpBookmark(pv_csBookMark_2004(1))        ''問題ブックマークに移動
 
-                                '(3)終了
-                                o_App.TaroLibrary.JumpEnd()
-                                o_App.TaroLibrary.CursorUp()
-                                o_App.TaroLibrary.StartOfLine(1)  ''行頭
+                                    '(2)開始
+                                    o_App.TaroLibrary.RangeMode = 2
+                                    o_App.TaroLibrary.RangeStart()  ''範囲選択開始
 
-                                o_App.TaroLibrary.RangeEnd()
+                                    '(3)終了
+                                    o_App.TaroLibrary.JumpEnd()
+                                    o_App.TaroLibrary.CursorUp()
+                                    o_App.TaroLibrary.StartOfLine(1)  ''行頭
 
-                                '(4)切りとり
-                                o_App.TaroLibrary.Clip()
-                                '(5)閉じる
-                                o_App.TaroLibrary.Quit()         '編集中のテキストを閉じる
+                                    o_App.TaroLibrary.RangeEnd()
 
-                                '新規文書へコピー
-                                o_App.TaroLibrary.JumpEnd()
-                                o_App.TaroLibrary.Paste()          ''ペースト（選択範囲を入れ換える)
+                                    '(4)切りとり
+                                    o_App.TaroLibrary.Clip()
+                                    '(5)閉じる
+                                    o_App.TaroLibrary.Quit()         '編集中のテキストを閉じる
 
+                                    '新規文書へコピー
+                                    o_App.TaroLibrary.JumpEnd()
+                                    o_App.TaroLibrary.Paste()          ''ペースト（選択範囲を入れ換える)
+
+                                End If
                             End If
-                        End If
-                    Next i
+                        Next i
 
-                    o_App.TaroLibrary.JumpStart()                ''文書の先頭（Ctrl + Home）
+                        o_App.TaroLibrary.JumpStart()                ''文書の先頭（Ctrl + Home）
+                    Catch
+                        o_App.Visible = True
+                        Throw
+                    End Try
 
                     ' Ichitaro was kept hidden while building and is shown only when finished.
                     o_App.Visible = True

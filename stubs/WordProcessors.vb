@@ -141,7 +141,7 @@ Namespace Global.WordStandIn
             Show()
         End Sub
 
-        Public Sub Quit()
+        Public Sub Quit(Optional ByVal SaveChanges As Object = Nothing)
             Docs.Clear()
             m_Visible = False
         End Sub
