@@ -55,6 +55,7 @@ Partial Public Class frmMain
                 If Not (ActRecursive(tvn, sEditedPath)) Then
                     MsgBox("同日、同名の名前がすでに登録されています。", MsgBoxStyle.Exclamation, "エラー")
                     Try
+                        e.CancelEdit = True
                         pv_TvnSelectedNode.EndEdit(True)
                     Catch
 
