@@ -70,7 +70,7 @@ Partial Public Class frmMain
                 strctHis.sHenshu = gp_dw2.Item(9) & ""
                 ' Column 10 is ExistIndex_1.ExistName, the answer status. Columns are read by
                 ' position: 0 FileID, 1 to 8 categories, 9 to 15 in SELECT order.
-                strctHis.sKaitou = gp_dw2.Item(pv_ciColumnDaimonID) & ""    '20080409
+                strctHis.sKaitou = gp_dw2.Item(10) & ""    '20080409
                 strctHis.sNannido = gp_dw2.Item(11) & ""
                 strctHis.sHoshiki = gp_dw2.Item(12) & ""
                 strctHis.iDaimonID = gp_dw2.Item(13) & ""
