@@ -178,7 +178,7 @@ Partial Public Class frmMain
 
         bSelectFlags(12) = Me.chkJKNendo2012.Checked
         bSelectFlags(11) = Me.chkJKNendo2011.Checked
-        bSelectFlags(pv_ciColumnDaimonID) = Me.chkJKNendo2010.Checked
+        bSelectFlags(10) = Me.chkJKNendo2010.Checked
         bSelectFlags(9) = Me.chkJKNendo2009.Checked
         bSelectFlags(8) = Me.chkJKNendo2008.Checked
         bSelectFlags(7) = Me.chkJKNendo2007.Checked
