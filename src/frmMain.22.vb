@@ -67,8 +67,9 @@ Partial Public Class frmMain
         Catch ex As Exception
 
             ' There is no Finally, so the cursor must also be reset here. The error itself is
-            ' not reported to the user.
+            ' then shown to the user.
             Me.Cursor = System.Windows.Forms.Cursors.Default
+            Call MessageBox.Show("(JKDaigaku)エラー番号：" & Err.Number & vbCrLf & Err.Description, "エラー")
 
         End Try
     End Function
@@ -215,6 +216,7 @@ Partial Public Class frmMain
         Catch ex As Exception
 
             Me.Cursor = System.Windows.Forms.Cursors.Default
+            Call MessageBox.Show("(JKKaitouHoushiki)エラー番号：" & Err.Number & vbCrLf & Err.Description, "エラー")
 
         End Try
     End Function
@@ -341,6 +343,7 @@ Partial Public Class frmMain
         Catch ex As Exception
 
             Me.Cursor = System.Windows.Forms.Cursors.Default
+            Call MessageBox.Show("(JKNanido)エラー番号：" & Err.Number & vbCrLf & Err.Description, "エラー")
 
         End Try
     End Function
@@ -446,6 +449,7 @@ Partial Public Class frmMain
         Catch ex As Exception
 
             Me.Cursor = System.Windows.Forms.Cursors.Default
+            Call MessageBox.Show("(JKChiiki)エラー番号：" & Err.Number & vbCrLf & Err.Description, "エラー")
 
         End Try
     End Function
@@ -604,6 +608,7 @@ Partial Public Class frmMain
         Catch ex As Exception
 
             Me.Cursor = System.Windows.Forms.Cursors.Default
+            Call MessageBox.Show("(JKNittei)エラー番号：" & Err.Number & vbCrLf & Err.Description, "エラー")
 
         End Try
     End Function
@@ -691,6 +696,7 @@ Partial Public Class frmMain
         Catch ex As Exception
 
             Me.Cursor = System.Windows.Forms.Cursors.Default
+            Call MessageBox.Show("(JKHoushiki)エラー番号：" & Err.Number & vbCrLf & Err.Description, "エラー")
 
         End Try
     End Function
@@ -813,6 +819,7 @@ Partial Public Class frmMain
         Catch ex As Exception
 
             Me.Cursor = System.Windows.Forms.Cursors.Default
+            Call MessageBox.Show("(JKTerm)エラー番号：" & Err.Number & vbCrLf & Err.Description, "エラー")
 
         End Try
     End Function
