@@ -323,6 +323,7 @@ Partial Public Class frmMain
             End With
             .Add(sGrbStyle)
         End With
+        grfBuf.Dispose()
 
         'dataGridにtableStyleRuisekiDataStyleを登載
         With Me.grdSearchTree
@@ -426,6 +427,8 @@ Partial Public Class frmMain
             End With
         Catch ex As Exception
             MessageBox.Show("frmMain:SetColorSearchTree：" & Err.Number & vbCrLf & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If grfBuf IsNot Nothing Then grfBuf.Dispose()
         End Try
     End Sub
 
@@ -515,6 +518,8 @@ Partial Public Class frmMain
             End With
         Catch ex As Exception
             MessageBox.Show("frmMain:AddSearchTree：" & Err.Number & vbCrLf & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If grfBuf IsNot Nothing Then grfBuf.Dispose()
         End Try
 
     End Sub
