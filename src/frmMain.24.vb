@@ -137,6 +137,8 @@ Partial Public Class frmMain
 			
 		Catch
 			
+		Finally
+			If Not g Is Nothing Then g.Dispose()
 		End Try
 		
 	End Sub
