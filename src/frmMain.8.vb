@@ -250,7 +250,7 @@ Partial Public Class frmMain
                     Dim fi As New FileInfo(pb_sIndexFilePath)
                     ' A current index of 0 or 1 byte is not carried over; a larger one becomes the
                     ' migration source before it is replaced.
-                    If 1L < fi.Length Then : pb_sOldIndexFilePath = pb_sIndexFilePath : Dim f As New frmSucceedDB : f.ShowDialog() : End If
+                    If fi.Exists AndAlso 1L < fi.Length Then : pb_sOldIndexFilePath = pb_sIndexFilePath : Dim f As New frmSucceedDB : f.ShowDialog() : End If
 
                     Try
                         ' A failed delete is ignored, but Rename then raises because the target
@@ -270,7 +270,7 @@ Partial Public Class frmMain
                 ' An older edition was already found in the registry, but a current index larger
                 ' than 1 byte takes precedence and is labelled Xam2011. The dialog is shown either
                 ' way.
-                If 1L < fi.Length Then : pb_sOldProgramName = "Xam2011" : pb_sOldIndexFilePath = pb_sIndexFilePath : Dim f As New frmSucceedDB : f.ShowDialog() : Else : Dim f As New frmSucceedDB : f.ShowDialog() : End If
+                If fi.Exists AndAlso 1L < fi.Length Then : pb_sOldProgramName = "Xam2011" : pb_sOldIndexFilePath = pb_sIndexFilePath : Dim f As New frmSucceedDB : f.ShowDialog() : Else : Dim f As New frmSucceedDB : f.ShowDialog() : End If
 
                 Try
                     Kill(pb_sIndexFilePath)
@@ -360,6 +360,8 @@ Partial Public Class frmMain
             cmdT.ExecuteNonQuery()
             connST.Close()
         Catch ex As Exception
+        Finally
+            connST.Dispose()
         End Try
     End Sub
 #End Region
