@@ -61,6 +61,8 @@ Partial Public Class frmOption
                     txtDir2011.Focus()
                     Exit Sub
                 End If
+            Else
+                chkUpdate2011.Checked = False
             End If
 
             'データフォルダ2010
