@@ -437,7 +437,7 @@ Public Class frmMakeTestWiz
                 End If
 
                 'ファイルの拡張子を取得
-                Select Case System.IO.Path.GetExtension(AddFileName)
+                Select Case System.IO.Path.GetExtension(AddFileName).ToLower
 
                     Case ".dot", ".dotx"
                         If strctMySubject.sInitWpApp.ToLower = "word" Then
@@ -525,7 +525,7 @@ Public Class frmMakeTestWiz
                 End If
 
                 'ファイルの拡張子を取得
-                Select Case System.IO.Path.GetExtension(AddFileName)
+                Select Case System.IO.Path.GetExtension(AddFileName).ToLower
 
                     Case ".dot", ".dotx"
                         If strctMySubject.sInitWpApp.ToLower <> "word" Then
@@ -636,7 +636,7 @@ Public Class frmMakeTestWiz
                 Dim fname As String = CType(current.Items(index), String)
 
                 'ファイルの拡張子を取得
-                Select Case System.IO.Path.GetExtension(fname)
+                Select Case System.IO.Path.GetExtension(fname).ToLower
 
                     Case ".dot", ".dotx"
                         ' The list holds only file names, so the full path is rebuilt from the

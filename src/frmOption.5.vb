@@ -272,7 +272,7 @@ Partial Public Class frmOption
                     Return
                 End If
 
-                Select Case Path.GetExtension(dragPath)
+                Select Case Path.GetExtension(dragPath).ToLower
                     Case ".dot", ".dotx"
                         ' A file whose type does not match the selected radio is skipped.
                         ' DragEnter already refuses such drops, so this rarely applies.
@@ -363,7 +363,7 @@ Partial Public Class frmOption
                     Return
                 End If
 
-                Select Case Path.GetExtension(dragPath)
+                Select Case Path.GetExtension(dragPath).ToLower
                     Case ".dot", ".dotx"
                         ' ファイルタイプが選択したテンプレートのタイプとあってない場合は終了
                         If rdoWord.Checked = False Then
@@ -484,7 +484,7 @@ Partial Public Class frmOption
                 sItem = CStr(dragListBox.Items(listboxIdx))
                 ' The list shows file names only. The extension decides which template folder the
                 ' full path is rebuilt from.
-                Select Case System.IO.Path.GetExtension(sItem)
+                Select Case System.IO.Path.GetExtension(sItem).ToLower
                     Case ".dot", ".dotx"
                         sItem = strctMySubject.sInitTempDir & "\word\" & sItem
 
@@ -641,31 +641,29 @@ Partial Public Class frmOption
 
         Dim bEnabled As Boolean = True
 
-        ' With no default template set, Delete stays enabled for every item.
-        If IsNothing(strctMySubject.sDefTemplate) = False Then
-            Dim sSelectFile As String = CStr(Me.lboxSelectFormat.SelectedItem)
-            If strctMySubject.sDefTemplate = sSelectFile Then
-                bEnabled = False
-            Else
-                Dim i As String
-                For Each i In pv_csSystemTemplate
-                    If rdoWord.Checked Then
-                        ' Only the .dot form of a system template name is matched, ignoring case.
-                        ' For Ichitaro only the .jtt form is matched.
-                        If (i & ".dot").ToLower = sSelectFile.ToLower Then
-                            bEnabled = False
-                            Exit For
-                        End If
-                    Else
-                        If (i & ".jtt").ToLower = sSelectFile.ToLower Then
-                            bEnabled = False
-                            Exit For
-                        End If
-
+        ' Delete is disabled for the default template and for system templates.
+        Dim sSelectFile As String = CStr(Me.lboxSelectFormat.SelectedItem)
+        If IsNothing(strctMySubject.sDefTemplate) = False AndAlso strctMySubject.sDefTemplate = sSelectFile Then
+            bEnabled = False
+        Else
+            Dim i As String
+            For Each i In pv_csSystemTemplate
+                If rdoWord.Checked Then
+                    ' Only the .dot form of a system template name is matched, ignoring case.
+                    ' For Ichitaro only the .jtt form is matched.
+                    If (i & ".dot").ToLower = sSelectFile.ToLower Then
+                        bEnabled = False
+                        Exit For
                     End If
-                Next
+                Else
+                    If (i & ".jtt").ToLower = sSelectFile.ToLower Then
+                        bEnabled = False
+                        Exit For
+                    End If
 
-            End If
+                End If
+            Next
+
         End If
 
         ' The menu item is found by its name. Renaming it in the designer makes this lookup return
@@ -705,7 +703,7 @@ Partial Public Class frmOption
                         Return
                     End If
 
-                    Select Case Path.GetExtension(sFileTempatePath)
+                    Select Case Path.GetExtension(sFileTempatePath).ToLower
                         Case ".dot", ".dotx"
                             If rdoWord.Checked Then
                                 Try

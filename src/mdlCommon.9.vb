@@ -240,16 +240,16 @@ Partial Module mdlCommon
             Do Until sFileName = ""
                 If Not IsNothing(sWpApp) Then
                     If sWpApp.ToLower = "ichitaro" Then
-                        If System.IO.Path.GetExtension(sFileName) = ".jtt" Or System.IO.Path.GetExtension(sFileName) = ".jttc" Then
+                        If System.IO.Path.GetExtension(sFileName).ToLower = ".jtt" Or System.IO.Path.GetExtension(sFileName).ToLower = ".jttc" Then
                             lboxSelectFormat.Items.Add(sFileName)
                         End If
                     Else
-                        If System.IO.Path.GetExtension(sFileName) = ".dot" Or System.IO.Path.GetExtension(sFileName) = ".dotx" Then
+                        If System.IO.Path.GetExtension(sFileName).ToLower = ".dot" Or System.IO.Path.GetExtension(sFileName).ToLower = ".dotx" Then
                             lboxSelectFormat.Items.Add(sFileName)
                         End If
                     End If
                 Else
-                    If System.IO.Path.GetExtension(sFileName) = ".dot" Or System.IO.Path.GetExtension(sFileName) = ".dotx" Then
+                    If System.IO.Path.GetExtension(sFileName).ToLower = ".dot" Or System.IO.Path.GetExtension(sFileName).ToLower = ".dotx" Then
                         lboxSelectFormat.Items.Add(sFileName)
                     End If
                 End If

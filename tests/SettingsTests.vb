@@ -109,13 +109,16 @@ Public Class SettingsTests
     <Fact>
     Public Sub DroppedTemplateIsAddedAndOnlyItCanBeDeleted()
         Dim sMine As String = IO.Path.Combine(sTempDir, "自作.dot")
+        Dim sUpper As String = IO.Path.Combine(sTempDir, "大文字.DOT")
         IO.File.WriteAllText(sMine, "")
+        IO.File.WriteAllText(sUpper, "")
         Using f As New frmOption
             LoadOptions(f, "setObject")
-            Dim data As New DataObject(DataFormats.FileDrop, New String() {sMine})
+            Dim data As New DataObject(DataFormats.FileDrop, New String() {sMine, sUpper})
             CallPrivate(f, "lboxSelectFormat_DragDrop", f.lboxSelectFormat, New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
             Assert.True(IO.File.Exists(IO.Path.Combine(sTempDir, "word", "自作.dot")))
             Assert.Contains("自作.dot", f.lboxSelectFormat.Items.Cast(Of String)())
+            Assert.Contains("大文字.DOT", f.lboxSelectFormat.Items.Cast(Of String)())
             Assert.Equal("B5縦.dot", f.lboxSelectFormat.SelectedItem)
 
             Dim deleteItem As ToolStripItem = f.ContextMenuStripPaperFormat.Items("ToolStripMenuItemDelete")
@@ -124,6 +127,12 @@ Public Class SettingsTests
                 CallPrivate(f, "ContextMenuStripPaperFormat_Opening", f.ContextMenuStripPaperFormat, New System.ComponentModel.CancelEventArgs())
                 Assert.Equal(sItem = "自作.dot", deleteItem.Enabled)
             Next
+            ' With no default template the built-in ones still can't be deleted.
+            strctMySubject.sDefTemplate = Nothing
+            f.lboxSelectFormat.SelectedItem = "A4縦.dot"
+            CallPrivate(f, "ContextMenuStripPaperFormat_Opening", f.ContextMenuStripPaperFormat, New System.ComponentModel.CancelEventArgs())
+            strctMySubject.sDefTemplate = "B5縦.dot"
+            Assert.False(deleteItem.Enabled)
         End Using
     End Sub
 
