@@ -378,12 +378,19 @@ Public Class frmSucceedDB
 				bOpen3 = False
 
 				' The master is renamed to a timestamped backup, the update file takes the
-				' master's name, and the backup is deleted. Any failure here is ignored and the
-				' completion message still follows.
+				' master's name, and the backup is deleted. A failed rename puts the master back
+				' and is reported; a failed delete is ignored.
 				Try
 					sBackup = sClone & "_" & Format(Now, "yyyyMMddHHmmss")
 					Rename(sClone, sBackup)
 					Rename(sRenamed, sClone)
+				Catch ex As Exception
+					If File.Exists(sBackup) AndAlso Not File.Exists(sClone) Then
+						Rename(sBackup, sClone)
+					End If
+					Throw
+				End Try
+				Try
 					Kill(sBackup)
 				Catch ex As Exception
 				End Try
