@@ -124,7 +124,7 @@ Partial Module mdlCommon
 
         'ダブルクオーテーションがあればはずす
         Dim bStr As Boolean
-        If (Chr(34) = Left(sFreeWord, 1)) And (Chr(34) = Right(sFreeWord, 1)) Then
+        If (Len(sFreeWord) > 1) And (Chr(34) = Left(sFreeWord, 1)) And (Chr(34) = Right(sFreeWord, 1)) Then
             bStr = True
             sFreeWord = sFreeWord.Substring(1, sFreeWord.Length - 2)
         Else
@@ -486,6 +486,10 @@ Partial Module mdlCommon
             sErrMsg = Err.Description
             sRet = sRetMsg
 
+        Finally
+
+            pcnADO_UPDATE.Dispose()
+
         End Try
 
         Return sRet
@@ -523,6 +527,10 @@ Partial Module mdlCommon
             sRetMsg = Err.Number
             sErrMsg = Err.Description
             sRet = sRetMsg
+
+        Finally
+
+            pcnADO_UPDATE.Dispose()
 
         End Try
 

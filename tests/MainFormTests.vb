@@ -134,6 +134,11 @@ Public Class MainFormTests
         Assert.Equal({"N003P01"}, Codes())
         Assert.Equal(20L, Scalar("IndexTbl_P.mdb", "SELECT COUNT(*) FROM KeyIndex"))
         Assert.Equal(1L, Scalar("IndexTbl_P.mdb", "SELECT COUNT(*) FROM KeyIndex WHERE KeyWord='電場'"))
+        ' A lone double quote is searched for as it is, not taken for an empty quoted phrase.
+        cbo.Text = """"
+        Dim texts As New List(Of String)
+        AnswerBoxes(Sub() Press("btnGo_Click"), DialogResult.OK, texts)
+        Assert.Equal({"エラー|該当するデータが１件もありません。"}, texts)
         Press("btnClearJoken_Click")
         cbo.Text = "  "
         Press("btnGo_Click")
