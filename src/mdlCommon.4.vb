@@ -33,6 +33,7 @@ Partial Module mdlCommon
 
         Dim sRtnVal As String
         Dim aHistory() As HISTORYINDEX = Nothing
+        Dim fsKekka As FileStream = Nothing
 
         Try
             'すべての履歴テーブルを読み込み、配列に格納
@@ -48,7 +49,7 @@ Partial Module mdlCommon
                 ' old trailing bytes.
                 File.Delete(sCSVFileName)
             End If
-            Dim fsKekka As FileStream = File.OpenWrite(sCSVFileName)
+            fsKekka = File.OpenWrite(sCSVFileName)
             ' Encoding.Default is the system ANSI code page. Inport_His_CSV reads with the same
             ' encoding, so the half-width katakana header and Japanese values round-trip only
             ' between machines with that code page.
@@ -112,6 +113,7 @@ Partial Module mdlCommon
             'エラートラップ
         Catch ex As Exception
             sErrMsg = CStr(Err.Number) & ":" & Err.Description
+            If fsKekka IsNot Nothing Then fsKekka.Close()
             Return sErrMsg
         End Try
 
@@ -138,11 +140,11 @@ Partial Module mdlCommon
 
         ' -1 makes the first row fetch the maximum TestID unless that row's own TestID is -1.
         iRecOldTestID = -1
+        Dim srReader = Nothing
         Try
             sBuffer = ""
             fSyutaimonji = False
             '検索ファイルOPEN
-            Dim srReader
             Try
                 srReader = New StreamReader(sCSVFileName, System.Text.Encoding.Default)
             Catch ex As Exception
@@ -183,6 +185,7 @@ Partial Module mdlCommon
                                 '新しいテストID保持
                                 iRecOldTestID = strTestHis.iTestID
                             Else
+                                srReader.close()
                                 Return sRtnVal
                             End If
                         End If
@@ -202,6 +205,7 @@ Partial Module mdlCommon
                             Return sBuffer
                         End If
                     Else
+                        srReader.close()
                         Return sRtnVal
                     End If
                 Else
@@ -224,6 +228,7 @@ Partial Module mdlCommon
             'エラートラップ
         Catch ex As Exception
             sBuffer = CStr(Err.Number) & ":" & Err.Description
+            If srReader IsNot Nothing Then srReader.close()
             Return sBuffer
         End Try
 
@@ -291,6 +296,8 @@ Partial Module mdlCommon
             sErrMsg = Err.Description
             ' The caller receives the error number, and the description stays in sErrMsg.
             Return CStr(Err.Number)
+        Finally
+            DBCon.Close()
         End Try
 
     End Function
