@@ -30,7 +30,7 @@ Partial Module mdlCommon
             '---------------------------------------------
             'システム非依存情報（LOCAL_MACHINE\SOFTWARE\LANRILOR\）
             'UseProxy
-            sTemp = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\LANRILOR\XAM2012", "UseProxy", "")
+            sTemp = "" & My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\LANRILOR\XAM2012", "UseProxy", "")
             ' The comparison ignores case, so "True" and "TRUE" both count. Any other text, such
             ' as "1" or "yes", reads as False.
             pb_bUseProxy = IIf(sTemp <> "", "true" = sTemp.ToLower, False)
