@@ -189,6 +189,7 @@ Partial Module mdlCommon
 				bChkReg = SetRegValueUAC(False, True, "", "", "")
 				If bChkReg = False Then
 					MsgBox("設定内容を保存できませんでした", MsgBoxStyle.Exclamation, MSGTTL_ERR)
+					pb_bConfigWriteSuccess = False
 				End If
 				' This call runs before the early exit, so it happens whether or not the save
 				' succeeded.
@@ -333,6 +334,7 @@ Partial Module mdlCommon
 			' Any exception stops the remaining writes. Values already written stay in the
 			' registry.
 			MsgBox("(WriteRegistry)エラー：" & Err.Number & vbCrLf & Err.Description)
+			pb_bConfigWriteSuccess = False
 		End Try
 
 	End Sub
