@@ -153,7 +153,7 @@ Partial Public Class frmMain
                 '分類５
                 txtBunrui5.Text = oDataRow(9) & ""
                 '分類６
-                txtBunrui6.Text = oDataRow(pv_ciColumnDaimonID) & ""
+                txtBunrui6.Text = oDataRow(10) & ""
                 '分類７
                 txtBunrui7.Text = oDataRow(11) & ""
 
@@ -191,7 +191,7 @@ Partial Public Class frmMain
                         ' case, takes the Else branch and hides the text.
                         If sMensekiID = "N" And strctMySubject.sDataDir(12) <> "" Or _
                             sMensekiID = "M" And strctMySubject.sDataDir(11) <> "" Or _
-                            sMensekiID = "L" And strctMySubject.sDataDir(pv_ciColumnDaimonID) <> "" Or _
+                            sMensekiID = "L" And strctMySubject.sDataDir(10) <> "" Or _
                             sMensekiID = "K" And strctMySubject.sDataDir(9) <> "" Or _
                             sMensekiID = "J" And strctMySubject.sDataDir(8) <> "" Or _
                             sMensekiID = "H" And strctMySubject.sDataDir(7) <> "" Or _
@@ -421,7 +421,7 @@ Partial Public Class frmMain
         'データの有無を返す
         If (iYear = 2012 And Trim(strctMySubject.sDataDir(12)) = "") Or _
             (iYear = 2011 And Trim(strctMySubject.sDataDir(11)) = "") Or _
-            (iYear = 2010 And Trim(strctMySubject.sDataDir(pv_ciColumnDaimonID)) = "") Or _
+            (iYear = 2010 And Trim(strctMySubject.sDataDir(10)) = "") Or _
             (iYear = 2009 And Trim(strctMySubject.sDataDir(9)) = "") Or _
             (iYear = 2008 And Trim(strctMySubject.sDataDir(8)) = "") Or _
             (iYear = 2007 And Trim(strctMySubject.sDataDir(7)) = "") Or _

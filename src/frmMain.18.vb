@@ -466,9 +466,8 @@ Partial Public Class frmMain
             iTestGcnt = -1
             For i = 0 To iMaxIndex
                 ' The date format "yyyy/MM/dd" always gives 10 characters, so this Mid keeps the
-                ' whole date only because pv_ciColumnDaimonID is 10. For example, "2012/04/05"
-                ' stays intact. Changing that constant would cut the date labels short.
-                sBuff = Mid(tvhistoryindex(i).dateDate.ToString("yyyy/MM/dd"), 1, pv_ciColumnDaimonID)
+                ' whole date. For example, "2012/04/05" stays intact.
+                sBuff = Mid(tvhistoryindex(i).dateDate.ToString("yyyy/MM/dd"), 1, 10)
                 '日付が前行と異なる場合、ツリーリストに追加して、カウントを一つ上げる。
                 If sBuffTmp <> sBuff Then
                     tvHistory.Nodes.Add(sBuff)

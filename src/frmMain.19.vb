@@ -474,10 +474,9 @@ Partial Public Class frmMain
         Try
             Select Case iLevel
                 Case 0
-                    ' Level 0 is the first ten characters of the path, the value of
-                    ' pv_ciColumnDaimonID. A shorter path raises, and "" is returned after the
-                    ' message.
-                    sRes = sPath.Substring(0, pv_ciColumnDaimonID)
+                    ' Level 0 is the first ten characters of the path. A shorter path raises, and ""
+                    ' is returned after the message.
+                    sRes = sPath.Substring(0, 10)
                 Case 1
                     iLengthIn = sPath.IndexOf("\")
                     iLengthOut = sPath.LastIndexOf("\")

@@ -57,7 +57,7 @@ Partial Public Class frmMain
         Me.Panel1.Margin = New System.Windows.Forms.Padding(0)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(208, 1)
-        Me.Panel1.TabIndex = pv_ciColumnFileID
+        Me.Panel1.TabIndex = 25
         '
         'btnJKNendo2010
         '
@@ -340,7 +340,7 @@ Partial Public Class frmMain
         Me.btnJKNendo2001.Location = New System.Drawing.Point(178, 92)
         Me.btnJKNendo2001.Name = "btnJKNendo2001"
         Me.btnJKNendo2001.Size = New System.Drawing.Size(27, 20)
-        Me.btnJKNendo2001.TabIndex = pv_ciColumnDaimonID
+        Me.btnJKNendo2001.TabIndex = 10
         Me.btnJKNendo2001.Text = "01"
         Me.btnJKNendo2001.UseVisualStyleBackColor = False
         Me.btnJKNendo2001.Visible = False
@@ -608,7 +608,7 @@ Partial Public Class frmMain
         Me.chkJKMondaiNaiyouNot.Location = New System.Drawing.Point(24, 384)
         Me.chkJKMondaiNaiyouNot.Name = "chkJKMondaiNaiyouNot"
         Me.chkJKMondaiNaiyouNot.Size = New System.Drawing.Size(72, 16)
-        Me.chkJKMondaiNaiyouNot.TabIndex = pv_ciColumnDaimonID
+        Me.chkJKMondaiNaiyouNot.TabIndex = 10
         Me.chkJKMondaiNaiyouNot.UseVisualStyleBackColor = False
         '
         'TabPage3

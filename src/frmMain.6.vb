@@ -415,7 +415,7 @@ Partial Public Class frmMain
         btnLockBikou.Margin = New System.Windows.Forms.Padding(2)
         btnLockBikou.Name = "btnLockBikou"
         btnLockBikou.Size = New System.Drawing.Size(20, 20)
-        btnLockBikou.TabIndex = Me.pv_ciColumnFileID
+        btnLockBikou.TabIndex = 25
         btnLockBikou.UseVisualStyleBackColor = False
         '
         'txtBikou
@@ -589,7 +589,7 @@ Partial Public Class frmMain
         lblMdsiBunrui5.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         lblMdsiBunrui5.Name = "lblMdsiBunrui5"
         lblMdsiBunrui5.Size = New System.Drawing.Size(37, 12)
-        lblMdsiBunrui5.TabIndex = Me.pv_ciColumnDaimonID
+        lblMdsiBunrui5.TabIndex = 10
         lblMdsiBunrui5.Text = "分類５"
         '
         'lblMdsiBunrui1
@@ -896,7 +896,7 @@ Partial Public Class frmMain
         btnListenSound.Cursor = System.Windows.Forms.Cursors.Hand
         btnListenSound.Dock = System.Windows.Forms.DockStyle.Right
         btnListenSound.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        btnListenSound.Location = New System.Drawing.Point(Me.pv_ciColumnDaimonID, 0)
+        btnListenSound.Location = New System.Drawing.Point(10, 0)
         btnListenSound.Margin = New System.Windows.Forms.Padding(2)
         btnListenSound.Name = "btnListenSound"
         btnListenSound.Size = New System.Drawing.Size(50, 20)

@@ -201,7 +201,7 @@ Partial Public Class frmMain
         Me.btnLast.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.btnLast.Location = New System.Drawing.Point(135, 0)
         Me.btnLast.Name = "btnLast"
-        Me.btnLast.Size = New System.Drawing.Size(pv_ciColumnFileID, 20)
+        Me.btnLast.Size = New System.Drawing.Size(25, 20)
         Me.btnLast.TabIndex = 4
         Me.btnLast.Text = ">>"
         Me.btnNext.Dock = System.Windows.Forms.DockStyle.Left
@@ -209,7 +209,7 @@ Partial Public Class frmMain
         Me.btnNext.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.btnNext.Location = New System.Drawing.Point(110, 0)
         Me.btnNext.Name = "btnNext"
-        Me.btnNext.Size = New System.Drawing.Size(pv_ciColumnFileID, 20)
+        Me.btnNext.Size = New System.Drawing.Size(25, 20)
         Me.btnNext.TabIndex = 3
         Me.btnNext.Text = ">"
         Me.txtRecCount.Dock = System.Windows.Forms.DockStyle.Left
@@ -223,9 +223,9 @@ Partial Public Class frmMain
         Me.btnMovePre.Dock = System.Windows.Forms.DockStyle.Left
         Me.btnMovePre.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnMovePre.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.btnMovePre.Location = New System.Drawing.Point(pv_ciColumnFileID, 0)
+        Me.btnMovePre.Location = New System.Drawing.Point(25, 0)
         Me.btnMovePre.Name = "btnMovePre"
-        Me.btnMovePre.Size = New System.Drawing.Size(pv_ciColumnFileID, 20)
+        Me.btnMovePre.Size = New System.Drawing.Size(25, 20)
         Me.btnMovePre.TabIndex = 1
         Me.btnMovePre.Text = "<"
         Me.btnMoveFirst.Dock = System.Windows.Forms.DockStyle.Left
@@ -233,7 +233,7 @@ Partial Public Class frmMain
         Me.btnMoveFirst.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.btnMoveFirst.Location = New System.Drawing.Point(0, 0)
         Me.btnMoveFirst.Name = "btnMoveFirst"
-        Me.btnMoveFirst.Size = New System.Drawing.Size(pv_ciColumnFileID, 20)
+        Me.btnMoveFirst.Size = New System.Drawing.Size(25, 20)
         Me.btnMoveFirst.TabIndex = 0
         Me.btnMoveFirst.Text = "<<"
         Me.PanelResult.BackgroundImage = CType(resources.GetObject("PanelResult.BackgroundImage"), System.Drawing.Image)
@@ -270,7 +270,7 @@ Partial Public Class frmMain
         Me.PictureBox2.Margin = New System.Windows.Forms.Padding(2)
         Me.PictureBox2.Name = "PictureBox2"
         Me.PictureBox2.Size = New System.Drawing.Size(84, 18)
-        Me.PictureBox2.TabIndex = pv_ciColumnDaimonID
+        Me.PictureBox2.TabIndex = 10
         Me.PictureBox2.TabStop = False
         Me.btnPutTray.BackColor = System.Drawing.Color.Transparent
         Me.btnPutTray.BackgroundImage = CType(resources.GetObject("btnPutTray.BackgroundImage"), System.Drawing.Image)
@@ -422,7 +422,7 @@ Partial Public Class frmMain
         Me.btnPreviewControl.Location = New System.Drawing.Point(0, 166)
         Me.btnPreviewControl.Margin = New System.Windows.Forms.Padding(0)
         Me.btnPreviewControl.Name = "btnPreviewControl"
-        Me.btnPreviewControl.Size = New System.Drawing.Size(pv_ciColumnDaimonID, 50)
+        Me.btnPreviewControl.Size = New System.Drawing.Size(10, 50)
         Me.btnPreviewControl.TabIndex = 0
         Me.btnPreviewControl.UseVisualStyleBackColor = False
         Me.imgPreviewControl.ImageStream = CType(resources.GetObject("imgPreviewControl.ImageStream"), System.Windows.Forms.ImageListStreamer)

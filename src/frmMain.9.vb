@@ -540,8 +540,8 @@ Partial Public Class frmMain
                     sDir = strctMySubject.sDataDir(12)
                 ElseIf strctMySubject.sDataDir(11) <> "" Then
                     sDir = strctMySubject.sDataDir(11)
-                ElseIf strctMySubject.sDataDir(pv_ciColumnDaimonID) <> "" Then
-                    sDir = strctMySubject.sDataDir(pv_ciColumnDaimonID)
+                ElseIf strctMySubject.sDataDir(10) <> "" Then
+                    sDir = strctMySubject.sDataDir(10)
                 ElseIf strctMySubject.sDataDir(9) <> "" Then
                     sDir = strctMySubject.sDataDir(9)
                 ElseIf strctMySubject.sDataDir(8) <> "" Then
