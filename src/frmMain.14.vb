@@ -44,7 +44,7 @@ Partial Public Class frmMain
                 If bAll Then
                     DispWpFileWithLine = DispWpFile_A(sDaimonNo, iYear, bExistCheck, bJumpAns)
                 Else
-                    DispWpFileWithLine = DispWpFile_B(sDaimonNo, iYear, CInt(GetStringFromDataGrid(DataGrid, iRow, 10)), sInfo, bExistCheck, bJumpAns)
+                    DispWpFileWithLine = DispWpFile_B(sDaimonNo, iYear, CInt(GetStringFromDataGrid(DataGrid, iRow, pv_ciColumnDaimonID)), sInfo, bExistCheck, bJumpAns)
                 End If
             End If
         Catch ex As Exception

@@ -360,7 +360,7 @@ Partial Public Class frmMain
                             arrValues(23) = hisIndex.sCommonNo
                             arrValues(24) = hisIndex.sNyushiInfo
                             arrValues(pv_ciColumnFileID) = hisIndex.sFileID
-                            arrValues(26) = hisIndex.sFindItems
+                            arrValues(pb_ciKensakuJokenColNum) = hisIndex.sFindItems
                             dtRows.Add(arrValues)
 
                         ElseIf LBound(aStrings) < UBound(aStrings) Then '全てが重複してない場合
@@ -422,7 +422,7 @@ Partial Public Class frmMain
                         arrValues(23) = hisIndex.sCommonNo
                         arrValues(24) = hisIndex.sNyushiInfo
                         arrValues(pv_ciColumnFileID) = hisIndex.sFileID
-                        arrValues(26) = hisIndex.sFindItems
+                        arrValues(pb_ciKensakuJokenColNum) = hisIndex.sFindItems
                         dtRows.Add(arrValues)
 
                     Else  '全てが重複していた場合、そのメッセージを表示

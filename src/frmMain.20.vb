@@ -353,8 +353,8 @@ Partial Public Class frmMain
                 Else
                     ' Unquoted text is split on single spaces. Because double spaces were
                     ' collapsed above, "a b c d e f" counts as 6 and is refused.
-                    If (5 < sZenbunWordList.Length) Then
-                        MsgBox("キーワードは" & 5 & "個以下で指定してください。", MsgBoxStyle.Exclamation, "エラー")
+                    If (MAX_JK_FREEWORD < sZenbunWordList.Length) Then
+                        MsgBox("キーワードは" & MAX_JK_FREEWORD & "個以下で指定してください。", MsgBoxStyle.Exclamation, "エラー")
                         Exit Sub
                     End If
                 End If

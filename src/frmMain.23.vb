@@ -317,7 +317,7 @@ Partial Public Class frmMain
                 .HeaderText = pv_sSTColumn(0)
                 ' Width is the measured header text plus 5 pixels. Example: text measuring 60.3
                 ' gives 65.3, stored as 65 in the Integer width.
-                .Width = grfBuf.MeasureString(pv_sSTColumn(0), Me.grdSearchTree.HeaderFont).Width + 5
+                .Width = grfBuf.MeasureString(pv_sSTColumn(0), Me.grdSearchTree.HeaderFont).Width + APPEND_ITEMWIDTH
                 .ReadOnly = True
 
             End With
@@ -420,7 +420,7 @@ Partial Public Class frmMain
                         '超えた分は切る
                         .TableStyles(0).GridColumnStyles(CStr(iIdx)).Width = 0
                     Else
-                        .TableStyles(0).GridColumnStyles(CStr(iIdx)).Width = grfBuf.MeasureString(pv_sSTColumn(iIdx), Me.grdSearchTree.HeaderFont).Width + 5
+                        .TableStyles(0).GridColumnStyles(CStr(iIdx)).Width = grfBuf.MeasureString(pv_sSTColumn(iIdx), Me.grdSearchTree.HeaderFont).Width + APPEND_ITEMWIDTH
                     End If
                 Next
 
@@ -500,7 +500,7 @@ Partial Public Class frmMain
                     With Column
                         .MappingName = iIdx
                         .HeaderText = pv_sSTColumn(iIdx)
-                        .Width = grfBuf.MeasureString(pv_sSTColumn(iIdx), Me.grdSearchTree.HeaderFont).Width + 5
+                        .Width = grfBuf.MeasureString(pv_sSTColumn(iIdx), Me.grdSearchTree.HeaderFont).Width + APPEND_ITEMWIDTH
                         .ReadOnly = True
 
                     End With

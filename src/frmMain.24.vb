@@ -130,7 +130,7 @@ Partial Public Class frmMain
 					Else
 						' A visible history column's width is its header text measured in the
 						' grid's header font, plus 5 pixels. A caption measuring 60.4 becomes 65.
-						grdSearchTree.TableStyles(0).GridColumnStyles.Item(CStr(i)).Width = CInt(g.MeasureString(pv_sSTColumn(i), grdSearchTree.HeaderFont).Width + 5)
+						grdSearchTree.TableStyles(0).GridColumnStyles.Item(CStr(i)).Width = CInt(g.MeasureString(pv_sSTColumn(i), grdSearchTree.HeaderFont).Width + APPEND_ITEMWIDTH)
 					End If
 				Next 
 			End With
