@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports Mono.Data.Sqlite
 Imports DataGridExLib
 
-' J1/J3: data carried over at start (master → user, update log, old database → new one).
+' Data carried over at start (master → user, update log, old database → new one).
 Public Class CarryOverTests
     Private ReadOnly sDir As String = TestData.NewDatabase()
 

@@ -1,11 +1,11 @@
 Imports System.Reflection
 Imports System.Windows.Forms
 
-' J16 and J18: web update timing and the help menu's PDF manual, through the program's own code.
-' The rebuild and system information (J17, J19) are in ToolsAndViewTests.
+' Web update timing and the help menu's PDF manual, through the program's own code.
+' The rebuild and system information are in ToolsAndViewTests.
 Public Class HandoverTests
 
-    ' J16: once the handover has recorded its time, the next start waits for the mode's interval.
+    ' Once the handover has recorded its time, the next start waits for the mode's interval.
     <Fact>
     Public Sub WebUpdateIsDueOnlyAfterTheModesInterval()
         Set_SubjectCode()
@@ -22,7 +22,7 @@ Public Class HandoverTests
         SetRegValue("WebUpdateTime", "")
     End Sub
 
-    ' J16: a year's data counts for the update only with a question file in its <kind>\N000
+    ' A year's data counts for the update only with a question file in its <kind>\N000
     ' folder, on another drive than the source (CD) folder, compared by the first three letters.
     <Fact>
     Public Sub WebUpdateNeedsTheYearsQuestionsCopiedOffTheSource()
@@ -37,7 +37,7 @@ Public Class HandoverTests
         Assert.False(SetYear_Of_Enabled())
     End Sub
 
-    ' J18: the PDF manual opened is the newest one that exists. Under Mono only an executable
+    ' The PDF manual opened is the newest one that exists. Under Mono only an executable
     ' file can be opened, so the manuals here are scripts that log their own name.
     <Fact>
     Public Sub PdfManualOpensTheNewestThatExists()

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports DataGridExLib
 
-' J4–J9, J20: the main window's search, tree, result grid, preview and edit jobs, each driven
+' The main window's search, tree, result grid, preview and edit jobs, each driven
 ' through its own handlers on a database with questions (the form is made but not shown).
 Public Class MainFormTests
     Inherits MainWindowTest
@@ -33,7 +33,7 @@ Public Class MainFormTests
         End Using
     End Function
 
-    ' J4: the basic tab narrows step by step; each step adds its node. No year ticked does nothing.
+    ' The basic tab narrows step by step; each step adds its node. No year ticked does nothing.
     <Fact>
     Public Sub ConditionSearchBasicTabNarrowsAndAddsNodes()
         Press("btnJKNendoExec_Click")
@@ -56,7 +56,7 @@ Public Class MainFormTests
         Assert.False(Ctl("chkJKNendo2012").Checked)
     End Sub
 
-    ' J4: the detail tabs, each from a cleared search; 大/中/小 lists cascade; NOT inverts.
+    ' The detail tabs, each from a cleared search; 大/中/小 lists cascade; NOT inverts.
     <Fact>
     Public Sub ConditionSearchDetailTabs()
         Dim lboxDai As ListBox = Ctl("lboxJKDaibunrui")
@@ -101,7 +101,7 @@ Public Class MainFormTests
         Next
     End Sub
 
-    ' J5: free word in the four scopes; the keyword list is kept in KeyIndex (added, date renewed,
+    ' Free word in the four scopes; the keyword list is kept in KeyIndex (added, date renewed,
     ' oldest deleted past 20); an empty word searches nothing.
     <Fact>
     Public Sub FreeWordSearchAndKeywordList()
@@ -146,7 +146,7 @@ Public Class MainFormTests
         Assert.Equal("", Tree())
     End Sub
 
-    ' J6: back, forward, picking an earlier node and clearing go through the SQL history.
+    ' Back, forward, picking an earlier node and clearing go through the SQL history.
     <Fact>
     Public Sub SearchTreeBackForwardPickAndClear()
         Ctl("chkJKNendo2012").Checked = True
@@ -169,7 +169,7 @@ Public Class MainFormTests
         Assert.Equal("", Tree())
     End Sub
 
-    ' J7: check all / none and the result CSV (columns as in its header line).
+    ' Check all / none and the result CSV (columns as in its header line).
     <Fact>
     Public Sub ResultCheckAllAndCsvExport()
         strctMySubject.sDataDir(11) = IO.Path.Combine(sDir, "Data11")
@@ -187,7 +187,7 @@ Public Class MainFormTests
         Assert.Equal({"""2012""", """2/25""", """1""", """"""}, {cols(2), cols(7), cols(8), cols(20)})
     End Sub
 
-    ' J8/J9: the preview of the current row, highlighted free word, and memo/notes/text saved
+    ' The preview of the current row, highlighted free word, and memo/notes/text saved
     ' into both databases on focus loss (also from the tray) and on close.
     <Fact>
     Public Sub PreviewAndEditingSaveIntoBothDatabases()

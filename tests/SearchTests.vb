@@ -1,6 +1,6 @@
 Imports DataGridExLib
 
-' J1/J4: the result grid is filled by the program's own InitSQL and GetRecords.
+' The result grid is filled by the program's own InitSQL and GetRecords.
 Public Class SearchTests
     Private ReadOnly grid As New clsDataGridEx
 

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Microsoft.Win32
 
-' J2, J3, J14, J15: the settings dialogs through their own code. The user's settings go to a
+' The settings dialogs through their own code. The user's settings go to a
 ' subject key of their own (HKCU\SOFTWARE\LANRILOR\XAM2012\SettingsTest), removed afterwards.
 Public Class SettingsTests
     Implements IDisposable

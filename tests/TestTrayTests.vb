@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports DataGridExLib
 
-' J11–J13: the test tray, making a test through the wizard and the word-processor stand-ins, and
+' The test tray, making a test through the wizard and the word-processor stand-ins, and
 ' the test history, each driven through the main window's own handlers (the form is made but not
 ' shown). Questions N001P01, N001P02 (2012) and M002P01 (2011) have Word and Ichitaro files;
 ' M002P02 has none and N001P03 is not edited.
@@ -92,7 +92,7 @@ Public Class TestTrayTests
         Return s
     End Function
 
-    ' J11: checked rows go into the tray (unedited and file-less ones are refused with one
+    ' Checked rows go into the tray (unedited and file-less ones are refused with one
     ' message), a second put adds no duplicate, 下へ moves the current row down, and a drag from
     ' the header moves nothing.
     <Fact>
@@ -114,7 +114,7 @@ Public Class TestTrayTests
         Assert.Empty(WhileAnswering(Sub() Run("dgWel_MouseUp", Grid("dgWel"), New MouseEventArgs(MouseButtons.Left, 1, rc.X + 2, rc.Y + 2, 0)), AddressOf Describe))
         Assert.Equal({"N001P02", "N001P01", "M002P01"}, Codes("dgWel"))
     End Sub
-    ' J12: an empty tray or one with no row checked is refused; テスト作成 from the three tray
+    ' An empty tray or one with no row checked is refused; テスト作成 from the three tray
     ' rows, through 作成 and the wizard's own button, in each order mode (講語別, 別々, 問題のみ,
     ' 解答のみ) in Word and Ichitaro: one document with each part under its heading and info line,
     ' in the wizard's row order (a drag reorders it); each made test adds one history set.
@@ -167,7 +167,7 @@ Public Class TestTrayTests
                      String.Join(" ", Values("SELECT TestID || FileNo FROM TestLogIndex ORDER BY TestKey")))
     End Sub
 
-    ' J12: a template dropped on the wizard's list is copied into the template folder and listed,
+    ' A template dropped on the wizard's list is copied into the template folder and listed,
     ' and the default template stays selected.
     <Fact>
     Public Sub TemplateDroppedOnTheWizardIsCopiedAndListed()
@@ -182,7 +182,7 @@ Public Class TestTrayTests
         End Using
     End Sub
 
-    ' J13: rows written as the wizard writes them show as date → set → question in the history
+    ' Rows written as the wizard writes them show as date → set → question in the history
     ' tree; a set is renamed (a second set of the same day may not take its name), put back into
     ' the tray with the question's memo, and a question and then a set are deleted.
     <Fact>
@@ -214,7 +214,7 @@ Public Class TestTrayTests
         Assert.Equal({"期末"}, SetNames())
     End Sub
 
-    ' J13: the history goes out to CSV and comes back in as a new set after the rows are gone;
+    ' The history goes out to CSV and comes back in as a new set after the rows are gone;
     ' a history file of another subject, or a file of another format, is refused and adds nothing.
     <Fact>
     Public Sub HistoryCsvRoundTripAndForeignFilesRefused()

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports System.Windows.Forms
 
-' J17, J19, J20: the admin tools' handover, the system information report and the view menu,
+' The admin tools' handover, the system information report and the view menu,
 ' each through frmMain's own handlers.
 Public Class ToolsAndViewTests
     Implements IDisposable
@@ -38,7 +38,7 @@ Public Class ToolsAndViewTests
         End Try
     End Sub
 
-    ' J17: after OK the rebuild program is started with its token (the stand-in logs it).
+    ' After OK the rebuild program is started with its token (the stand-in logs it).
     ' The question install (MenuTInstData) ends the process with End after the same kind of
     ' handover, so it can't be driven inside the test host.
     <Fact>
@@ -61,7 +61,7 @@ Public Class ToolsAndViewTests
         End Try
     End Sub
 
-    ' J19: the report on the desktop in Shift_JIS, with every section in order.
+    ' The report on the desktop in Shift_JIS, with every section in order.
     <Fact>
     Public Sub SystemInformationReportHasEverySection()
         Dim sDesk As String = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
@@ -81,7 +81,7 @@ Public Class ToolsAndViewTests
         Next
     End Sub
 
-    ' J20: on the shown window, the search area and the preview open and close with their menu
+    ' On the shown window, the search area and the preview open and close with their menu
     ' checks and button images, a double click on the quick view toggles the info tabs (Load
     ' shows them), and a resize centres the preview button.
     ' Exit ends the process (End), so it is not driven here.

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports DataGridExLib
 
-' J10: opening a question's files from the main window (DispWpFile → DispWpFileWithLine →
+' Opening a question's files from the main window (DispWpFile → DispWpFileWithLine →
 ' DispWpFile_A/_B/_C, DispFile, DispTxtFile) on question files of the three eras; the word-processor
 ' stand-ins write each shown document to XAM_WP_OUT.
 Public Class WordProcessorTests
