@@ -23,10 +23,10 @@ Partial Public Class frmMain
         MyBase.Dispose(disposing)
     End Sub
 
-#Region " ÉÅÉìÉoéQè∆ "
+#Region " メンバ参照 "
 #End Region
 
-#Region " ÉÅÉìÉoïœêî "
+#Region " メンバ変数 "
     ''' <summary>
     ''' The startup form is built along with this form, whether or not it is ever shown. VB runs
     ''' field initializers right after MyBase.New and before InitializeComponent.
