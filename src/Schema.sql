@@ -21,7 +21,7 @@ CREATE TABLE MainIndex (
   UpdateDate   JETDATE,      -- Jet: DATETIME; stored as 'yyyy/MM/dd'
   UpdateVer    INT,
   CommonNo     TEXT(50) COLLATE NOCASE,
-  [新着]        TEXT(10),     -- selected by name in every search (mdlCommon.2.vb); nothing fills it
+  [新着]        TEXT(10),     -- selected by name in every search (mdlCommon.SearchSql.vb); nothing fills it
   CONSTRAINT PK_MainIndex PRIMARY KEY (FileID, DaimonID)
 );
 CREATE INDEX IX_MainIndex_DaimonNo  ON MainIndex (DaimonNo);
@@ -97,7 +97,7 @@ CREATE TABLE TestLogIndex (      -- column ORDER matters (16 positional values)
 );
 CREATE TABLE YearSelect (
   [Year]   INT NOT NULL,
-  [Select] BIT NOT NULL DEFAULT 0,    -- read as Boolean: .Item("Select") = True (mdlCommon.11.vb)
+  [Select] BIT NOT NULL DEFAULT 0,    -- read as Boolean: .Item("Select") = True (mdlCommon.DatabaseCopy.vb)
   CONSTRAINT PK_YearSelect PRIMARY KEY ([Year])
 );
 
