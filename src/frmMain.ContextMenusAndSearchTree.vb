@@ -22,10 +22,10 @@ Partial Public Class frmMain
         Try
             ' サウンド再生
             Call PlaySound("Type.wav")
-            ' Rows are addressed through pv_sDropDownRow, the row the menu opened on, not the
+            ' Rows are addressed through pv_sMouseDownRow, the row the menu opened on, not the
             ' current cell. A row whose column 2 does not equal pv_sHensyu_Exist is refused before
             ' any file check.
-            If GetStringFromDataGrid(dgResult, CInt(pv_sDropDownRow), 2) <> pv_sHensyu_Exist Then
+            If GetStringFromDataGrid(dgResult, CInt(pv_sMouseDownRow), 2) <> pv_sHensyu_Exist Then
                 MessageBox.Show("編集なしの問題はテストトレイに入れられません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -35,10 +35,10 @@ Partial Public Class frmMain
                 MessageBox.Show("ワープロファイルが参照先にないためテストトレイに入れられません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
-            Call SetTestTrayFromResult(CInt(pv_sDropDownRow))
+            Call SetTestTrayFromResult(CInt(pv_sMouseDownRow))
             ' Selection moves from the current row to the row just put into the tray.
             dgResult.UnSelect(dgResult.CurrentRowIndex)
-            dgResult.Select(CInt(pv_sDropDownRow))
+            dgResult.Select(CInt(pv_sMouseDownRow))
         Catch ex As Exception
             MessageBox.Show("(conMenuResult_TrayIn_Click)エラー番号：" & Err.Number & vbCrLf & Err.Description, "エラー")
         End Try
@@ -47,7 +47,7 @@ Partial Public Class frmMain
     Private Sub conMenuResult_CheckOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenuResult_CheckOn.Click
         Try
             ' Only column 0 of the menu's row changes. Other selected rows are left as they are.
-            dgResult.Item(CInt(pv_sDropDownRow), 0) = True
+            dgResult.Item(CInt(pv_sMouseDownRow), 0) = True
         Catch ex As Exception
             MessageBox.Show("(conMenuResult_CheckOn_Click)エラー番号：" & Err.Number & vbCrLf & Err.Description, "エラー")
         End Try
@@ -55,7 +55,7 @@ Partial Public Class frmMain
 
     Private Sub conMenuResult_CheckOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenuResult_CheckOff.Click
         Try
-            dgResult.Item(CInt(pv_sDropDownRow), 0) = False
+            dgResult.Item(CInt(pv_sMouseDownRow), 0) = False
         Catch ex As Exception
             MessageBox.Show("(conMenuResult_CheckOff_Click)エラー番号：" & Err.Number & vbCrLf & Err.Description, "エラー")
         End Try

@@ -9,7 +9,7 @@ Partial Public Class frmMain
 
     Private Sub SetDBFileName()
         Dim iIndex1 As Integer
-        Dim sTmp As String = IsAppendSeparator(strctMySubject.sDatabaseDir)    '末尾に¥をつけない設定の場合の分岐
+        Dim sTmp As String = GetSeparator(strctMySubject.sDatabaseDir)    '末尾に¥をつけない設定の場合の分岐
         pb_sIndexFilePath = strctMySubject.sDatabaseDir & sTmp & "IndexTbl_P.mdb"
         pb_sNewIndexFilePath = strctMySubject.sDatabaseDir & sTmp & "IndexTbl_P_v2??.mdb"
 
@@ -40,7 +40,7 @@ Partial Public Class frmMain
             If strctMySubject.sUserLevel.ToLower = "admin" Then
                 Dim sDataBaseDir As String = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\LANRILOR\XAM2011\" & strctMySubject.sSubjectNameEN, "DatabaseDir", "")
                 Dim sProductVersion As String = ""
-                pb_sOldIndexFilePath = sDataBaseDir & IsAppendSeparator(sDataBaseDir) & "IndexTbl_P.mdb"
+                pb_sOldIndexFilePath = sDataBaseDir & GetSeparator(sDataBaseDir) & "IndexTbl_P.mdb"
                 If Not File.Exists(pb_sOldIndexFilePath) Then
                     ' Throwing jumps to the Catch, which clears the path so the next older edition
                     ' is tried.
@@ -70,7 +70,7 @@ Partial Public Class frmMain
                 If strctMySubject.sUserLevel.ToLower = "admin" Then
                     Dim sDataBaseDir As String = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\LANRILOR\XAM2010\" & strctMySubject.sSubjectNameEN, "DatabaseDir", "")
                     Dim sProductVersion As String = ""
-                    pb_sOldIndexFilePath = sDataBaseDir & IsAppendSeparator(sDataBaseDir) & "IndexTbl_P.mdb"
+                    pb_sOldIndexFilePath = sDataBaseDir & GetSeparator(sDataBaseDir) & "IndexTbl_P.mdb"
                     If Not File.Exists(pb_sOldIndexFilePath) Then
                         Throw New Exception("")
                     End If
@@ -97,7 +97,7 @@ Partial Public Class frmMain
                     ' DatabaseDir.
                     Dim sDataBaseDir As String = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\LANRILOR\XAM2009\" & strctMySubject.sSubjectNameEN, "InstallDir", "")
                     Dim sProductVersion As String = ""
-                    pb_sOldIndexFilePath = sDataBaseDir & IsAppendSeparator(sDataBaseDir) & "IndexTbl_P.mdb"
+                    pb_sOldIndexFilePath = sDataBaseDir & GetSeparator(sDataBaseDir) & "IndexTbl_P.mdb"
                     If Not File.Exists(pb_sOldIndexFilePath) Then
                         Throw New Exception("")
                     End If
@@ -122,7 +122,7 @@ Partial Public Class frmMain
                 If strctMySubject.sUserLevel.ToLower = "admin" Then
                     Dim sDataBaseDir As String = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\LANRILOR\XAM2008\" & strctMySubject.sSubjectNameEN, "InstallDir", "")
                     Dim sProductVersion As String = ""
-                    pb_sOldIndexFilePath = sDataBaseDir & IsAppendSeparator(sDataBaseDir) & "IndexTbl_P.mdb"
+                    pb_sOldIndexFilePath = sDataBaseDir & GetSeparator(sDataBaseDir) & "IndexTbl_P.mdb"
                     If Not File.Exists(pb_sOldIndexFilePath) Then
                         Throw New Exception("")
                     End If
@@ -147,7 +147,7 @@ Partial Public Class frmMain
                 If strctMySubject.sUserLevel.ToLower = "admin" Then
                     Dim sDataBaseDir As String = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\LANRILOR\XAM2007\" & strctMySubject.sSubjectNameEN, "InstallDir", "")
                     Dim sProductVersion As String = ""
-                    pb_sOldIndexFilePath = sDataBaseDir & IsAppendSeparator(sDataBaseDir) & "IndexTbl_P.mdb"
+                    pb_sOldIndexFilePath = sDataBaseDir & GetSeparator(sDataBaseDir) & "IndexTbl_P.mdb"
                     If Not File.Exists(pb_sOldIndexFilePath) Then
                         Throw New Exception("")
                     End If
@@ -172,7 +172,7 @@ Partial Public Class frmMain
                 If strctMySubject.sUserLevel.ToLower = "admin" Then
                     Dim sDataBaseDir As String = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\LANRILOR\XAM2006\" & strctMySubject.sSubjectNameEN, "InstallDir", "")
                     Dim sProductVersion As String = ""
-                    pb_sOldIndexFilePath = sDataBaseDir & IsAppendSeparator(sDataBaseDir) & "IndexTbl_P.mdb"
+                    pb_sOldIndexFilePath = sDataBaseDir & GetSeparator(sDataBaseDir) & "IndexTbl_P.mdb"
                     If Not File.Exists(pb_sOldIndexFilePath) Then
                         Throw New Exception("")
                     End If
@@ -197,7 +197,7 @@ Partial Public Class frmMain
                 If strctMySubject.sUserLevel.ToLower = "admin" Then
                     Dim sDataBaseDir As String = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\LANRILOR\XAM2005\" & strctMySubject.sSubjectNameEN, "InstallDir", "")
                     Dim sProductVersion As String = ""
-                    pb_sOldIndexFilePath = sDataBaseDir & IsAppendSeparator(sDataBaseDir) & "IndexTbl_P.mdb"
+                    pb_sOldIndexFilePath = sDataBaseDir & GetSeparator(sDataBaseDir) & "IndexTbl_P.mdb"
                     If Not File.Exists(pb_sOldIndexFilePath) Then
                         Throw New Exception("")
                     End If
@@ -222,7 +222,7 @@ Partial Public Class frmMain
                 If strctMySubject.sUserLevel.ToLower = "admin" Then
                     Dim sDataBaseDir As String = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\LANRILOR\XAM2004\" & strctMySubject.sSubjectNameEN, "InstallDir", "")
                     Dim sProductVersion As String = ""
-                    pb_sOldIndexFilePath = sDataBaseDir & IsAppendSeparator(sDataBaseDir) & "IndexTbl_P.mdb"
+                    pb_sOldIndexFilePath = sDataBaseDir & GetSeparator(sDataBaseDir) & "IndexTbl_P.mdb"
                     If Not File.Exists(pb_sOldIndexFilePath) Then
                         Throw New Exception("")
                     End If
@@ -317,15 +317,15 @@ Partial Public Class frmMain
         ' Set before any early exit so other forms see the shutdown even when nothing is saved.
         pb_bClosingForm = True '他フォームを閉じる。dev表示中
         Dim connST As New OleDbConnection
-        Dim iCurrentDaimonNo_m As Integer
+        Dim iCurrentRow As Integer
         ' Read-only text cannot have been edited, so there is nothing to save.
         If rtxtKaniHyouji.ReadOnly = True Then Exit Sub
         ' Every failure is swallowed, so a save error never blocks closing the form.
         Try
             ' 0 selects dgResult and 1 selects dgWel; any other value skips saving.
             Select Case pv_iActiveGrid
-                Case 0 : iCurrentDaimonNo_m = dgResult.CurrentCell.RowNumber
-                Case 1 : iCurrentDaimonNo_m = dgWel.CurrentCell.RowNumber
+                Case 0 : iCurrentRow = dgResult.CurrentCell.RowNumber
+                Case 1 : iCurrentRow = dgWel.CurrentCell.RowNumber
                 Case Else : Exit Sub
             End Select
             Dim sTmp As String = Trim(rtxtKaniHyouji.Text)
@@ -336,8 +336,8 @@ Partial Public Class frmMain
 
             Select Case pv_iActiveGrid
                 ' Column 22 of the current row supplies the DaimonNo key.
-                Case 0 : strSQL = strSQL & "WHERE DaimonNo=?" : sDaimonNo = GetStringFromDataGrid(dgResult, iCurrentDaimonNo_m, 22)
-                Case 1 : strSQL = strSQL & "WHERE DaimonNo=?" : sDaimonNo = GetStringFromDataGrid(dgWel, iCurrentDaimonNo_m, 22)
+                Case 0 : strSQL = strSQL & "WHERE DaimonNo=?" : sDaimonNo = GetStringFromDataGrid(dgResult, iCurrentRow, 22)
+                Case 1 : strSQL = strSQL & "WHERE DaimonNo=?" : sDaimonNo = GetStringFromDataGrid(dgWel, iCurrentRow, 22)
             End Select
 
             connST.ConnectionString = CreateDBConnStr()

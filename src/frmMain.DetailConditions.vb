@@ -107,8 +107,8 @@ Partial Public Class frmMain
         '	5			小論文(1)
         Dim iKaihouCode(lboxJKKaitou.SelectedIndices.Count - 1) As Integer
         Dim i As Integer
-        Dim bankaku As String
-        bankaku = ""
+        Dim sTreeStr As String
+        sTreeStr = ""
         For i = LBound(iKaihouCode) To UBound(iKaihouCode)
             ' SelectedIndices is zero-based, so adding 1 gives the list position used in the
             ' table above, and the Select Case then swaps that for the database code. For
@@ -130,24 +130,24 @@ Partial Public Class frmMain
             ' SelectedItems keeps the same ascending index order as SelectedIndices, so label
             ' i always names code i. The same selection therefore always builds the same label
             ' text for the duplicate check.
-            bankaku = bankaku & lboxJKKaitou.SelectedItems(i)
+            sTreeStr = sTreeStr & lboxJKKaitou.SelectedItems(i)
 
 
             If i < UBound(iKaihouCode) Then
-                bankaku = bankaku & STR_TREEORSEP
+                sTreeStr = sTreeStr & STR_TREEORSEP
             End If
         Next i
 
         If bFlag = True Then
             ' With NOT checked, the label becomes STR_TREENOT + label + ")", so a negated
             ' search gets a different key from the plain one.
-            bankaku = STR_TREENOT & bankaku & ")"
+            sTreeStr = STR_TREENOT & sTreeStr & ")"
         End If
 
         '----------------------------------
         '★既に同じ意味の検索がされているか
         '----------------------------------
-        If IsExistSearchTree(">" & bankaku) = True Then
+        If IsExistSearchTree(">" & sTreeStr) = True Then
             Exit Sub
         End If
 
@@ -157,7 +157,7 @@ Partial Public Class frmMain
         ' JKKaitouHoushiki. In both cases nothing is added to the search tree and the SQL
         ' history step is rolled back.
         If iRecordSu <> 0 Then
-            AddSearchTree(">" & bankaku)
+            AddSearchTree(">" & sTreeStr)
         Else
             ' Rolled back only after JKKaitouHoushiki has already refreshed the display and
             ' the tree colour for the zero result.
@@ -250,8 +250,8 @@ Partial Public Class frmMain
         '	4			難(１)
         Dim iNanidoCode(lboxJKNanido.SelectedIndices.Count - 1) As Integer
         Dim i As Integer
-        Dim bankaku As String
-        bankaku = ""
+        Dim sTreeStr As String
+        sTreeStr = ""
         For i = LBound(iNanidoCode) To UBound(iNanidoCode)
             ' Difficulty codes run opposite to the list order, so code = 5 - position. For
             ' example, the top row (index 0, position 1) becomes 4 and the bottom row
@@ -267,28 +267,28 @@ Partial Public Class frmMain
                 Case 4
                     iNanidoCode(i) = 1
             End Select
-            bankaku = bankaku & lboxJKNanido.SelectedItems(i)
+            sTreeStr = sTreeStr & lboxJKNanido.SelectedItems(i)
 
             If i < UBound(iNanidoCode) Then
-                bankaku = bankaku & STR_TREEORSEP
+                sTreeStr = sTreeStr & STR_TREEORSEP
             End If
         Next i
 
         If bFlag = True Then
-            bankaku = STR_TREENOT & bankaku & ")"
+            sTreeStr = STR_TREENOT & sTreeStr & ")"
         End If
 
         '----------------------------------
         '★既に同じ意味の検索がされているか
         '----------------------------------
-        If IsExistSearchTree(">" & bankaku) = True Then
+        If IsExistSearchTree(">" & sTreeStr) = True Then
             Exit Sub
         End If
 
         '難易度で絞込み
         iRecordSu = JKNanido(iNanidoCode, bFlag)
         If iRecordSu <> 0 Then
-            AddSearchTree(">" & bankaku)
+            AddSearchTree(">" & sTreeStr)
         Else
             RollbackSQLHistory()
         End If

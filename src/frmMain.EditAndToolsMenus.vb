@@ -380,7 +380,7 @@ Partial Public Class frmMain
             Select Case MessageBox.Show("Webアップデートを行うため、Xam2012を終了します。", "メッセージ", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
                 Case DialogResult.OK
                     Try
-                        sStartPath = strctMySubject.sInitInstallDir & IsAppendSeparator(strctMySubject.sInitInstallDir) & "WebUpdateP.exe"
+                        sStartPath = strctMySubject.sInitInstallDir & GetSeparator(strctMySubject.sInitInstallDir) & "WebUpdateP.exe"
                         ' The update file name is passed inside square brackets. The automatic
                         ' path adds "silent" in front.
                         System.Diagnostics.Process.Start(sStartPath, "[" & strctMySubject.sUpdateFile & "]")
@@ -465,7 +465,7 @@ Partial Public Class frmMain
                     Exit Try
                 End If
                 Try
-                    sStartPath = strctMySubject.sInitInstallDir & IsAppendSeparator(strctMySubject.sInitInstallDir) & "WebUpdateP.exe"
+                    sStartPath = strctMySubject.sInitInstallDir & GetSeparator(strctMySubject.sInitInstallDir) & "WebUpdateP.exe"
                     ' "silent" before the bracketed update file is the only difference from the
                     ' argument the manual update menu passes.
                     System.Diagnostics.Process.Start(sStartPath, "silent[" & strctMySubject.sUpdateFile & "]")

@@ -280,7 +280,7 @@ Partial Public Class frmMain
                     Application.DoEvents()
                     frmInitSetUpStart = Nothing
                 End If
-                Dim sPath As String = strctMySubject.sDatabaseDir & IsAppendSeparator(strctMySubject.sDatabaseDir) & "Update\" & _
+                Dim sPath As String = strctMySubject.sDatabaseDir & GetSeparator(strctMySubject.sDatabaseDir) & "Update\" & _
                                       "___$$$BootRebuild$$$___" & ".$$$"
                 'アプリ起動中でのシャットダウンから来た場合
                 If My.Computer.FileSystem.FileExists(sPath) Then
@@ -580,7 +580,7 @@ Partial Public Class frmMain
         Try
             With OpenFileDialog1
                 .Filter = "すべてのファイル(*.*)|*.*"
-                .InitialDirectory = strctMySubject.sInitInstallDir & IsAppendSeparator(strctMySubject.sInitInstallDir) & "Utilities"
+                .InitialDirectory = strctMySubject.sInitInstallDir & GetSeparator(strctMySubject.sInitInstallDir) & "Utilities"
                 Dim dr As DialogResult = .ShowDialog()
                 If dr = Windows.Forms.DialogResult.OK Then
                     Call System.Diagnostics.Process.Start(OpenFileDialog1.FileName)

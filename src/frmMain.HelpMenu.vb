@@ -404,7 +404,7 @@ Partial Public Class frmMain
         Dim frmMak As New frmMakeTestWiz        '作成ウィザード
         Dim ds As DataSet                       '作成対象データセット
         Dim i, j As Integer
-        Dim iRect As Integer
+        Dim iCheckedCount As Integer
 
         ds = DirectCast(dgWel.DataSource, DataSet)              'データセット取得
         Dim dt As DataTable = ds.Tables(dgWel.DataMember)      'データテーブル指定
@@ -427,7 +427,7 @@ Partial Public Class frmMain
 
         End Select
 
-        iRect = 0
+        iCheckedCount = 0
 
         '列チェックがあるか　Ver.1.4
         With dt
@@ -436,19 +436,19 @@ Partial Public Class frmMain
             For j = 0 To (result - 1) Step 1
                 ' Column 0 is the check column. Only rows whose value equals True are counted.
                 If .Rows(j).Item(0) = True Then
-                    iRect = iRect + 1
+                    iCheckedCount = iCheckedCount + 1
                 End If
             Next j
         End With
 
-        If iRect = 0 Then
+        If iCheckedCount = 0 Then
             MsgBox("チェックが１つもつけられていません。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "エラー")
             Exit Sub
         End If
 
         ' 1 to 20 checked questions go straight to the wizard. 21 to 99 need confirmation in
         ' frmAlertMakeTest, and 100 or more are refused.
-        If 20 < iRect And iRect < 100 Then
+        If 20 < iCheckedCount And iCheckedCount < 100 Then
             Dim frmAlertMkTest As frmAlertMakeTest
             'テスト数がおおい場合、ページ数が増えて、紙の無駄なのと、
             '作問の効率化を図る為
@@ -458,7 +458,7 @@ Partial Public Class frmMain
             If frmAlertMkTest.IsMakeTest() = False Then
                 Exit Sub
             End If
-        ElseIf 100 <= iRect Then
+        ElseIf 100 <= iCheckedCount Then
             MsgBox("一度に100問以上のテスト作成はできません。" & vbCrLf & _
                    "テスト作成の問題数を減らしてください。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "エラー")
             Exit Sub
@@ -466,11 +466,11 @@ Partial Public Class frmMain
 
         ' One row per checked question. The second dimension drops the check column, so with 6
         ' mapping names (UBound 5) and 3 checked rows this becomes (2, 4).
-        ReDim pb_sTblLinkData(iRect - 1, UBound(pb_sMappingNameTbl1) - 1)
+        ReDim pb_sTblLinkData(iCheckedCount - 1, UBound(pb_sMappingNameTbl1) - 1)
 
-        ' iRect is reused as the write index. This pass must pick exactly the rows the counting
+        ' iCheckedCount is reused as the write index. This pass must pick exactly the rows the counting
         ' pass found, or the array is overrun or left with empty rows.
-        iRect = 0
+        iCheckedCount = 0
 
         '作成対象問題をpb_sTblLinkDataに格納
         'KETANがチェックが付いていれば格納
@@ -482,9 +482,9 @@ Partial Public Class frmMain
                     For i = LBound(pb_sTblLinkData, 2) To UBound(pb_sTblLinkData, 2) Step 1
                         ' Item(i + 1) skips the check column at 0, so array column 0 holds the
                         ' second grid column. & "" forces each value to a String.
-                        pb_sTblLinkData(iRect, i) = .Rows(j).Item(i + 1) & ""
+                        pb_sTblLinkData(iCheckedCount, i) = .Rows(j).Item(i + 1) & ""
                     Next i
-                    iRect = iRect + 1
+                    iCheckedCount = iCheckedCount + 1
                 End If
             Next j
         End With

@@ -121,22 +121,22 @@ Partial Public Class frmMain
         Dim iNodeCount As Integer
         Dim tvnc() As TreeNode
         Dim sDelNode As String
-        Dim sSizen As String
-        Dim sName As String
+        Dim sDaimonNo As String
+        Dim sDate As String
         Dim sResult As String
-        Dim sOtherInfo As String = ""
-        Dim isFirst As Integer
+        Dim sErrMsg As String = ""
+        Dim iNodeLevel As Integer
         Dim sSetName As String
 
 
         Try
             If (MsgBoxResult.Cancel = MsgBox("指定した履歴を削除してよろしいですか？", MsgBoxStyle.OKCancel + MsgBoxStyle.Question, "確認")) Then Exit Sub
             sDelNode = pv_TvnSelectedNode.FullPath
-            isFirst = GetNodeLevel(sDelNode)
-            ' sName is the date part: the text before the first backslash, or the whole path for a
+            iNodeLevel = GetNodeLevel(sDelNode)
+            ' sDate is the date part: the text before the first backslash, or the whole path for a
             ' date node.
-            If isFirst > 0 Then sName = VB.Mid(sDelNode, 1, sDelNode.IndexOf("\")) Else sName = sDelNode
-            If isFirst = 0 Then     '年まで削除の場合
+            If iNodeLevel > 0 Then sDate = VB.Mid(sDelNode, 1, sDelNode.IndexOf("\")) Else sDate = sDelNode
+            If iNodeLevel = 0 Then     '年まで削除の場合
                 For Each tv1child In pv_TvnSelectedNode.Nodes
                     iNodeBuf = -1
                     For Each tv2child In tv1child.Nodes  '月まで削除
@@ -145,12 +145,12 @@ Partial Public Class frmMain
 
                         ' The first seven characters of the item node's text are passed on. A text
                         ' shorter than seven raises, which ends the whole delete in the Catch.
-                        sSizen = GetNodeItem(sDelNode, 2).Substring(0, 7)
+                        sDaimonNo = GetNodeItem(sDelNode, 2).Substring(0, 7)
                         sSetName = GetNodeItem(sDelNode, 1)
                         ' A non-empty result means failure, and the loop stops there. Logs already
                         ' deleted in this pass stay deleted, and nodes of the current group not
                         ' yet removed stay in the tree.
-                        sResult = Del_TestLogIndex(sName, sSizen, sSetName, sOtherInfo)
+                        sResult = Del_TestLogIndex(sDate, sDaimonNo, sSetName, sErrMsg)
                         '----------------
                         '履歴インデックスエリアに問題が保存されているかどうかのチェックは必要なし。
                         '削除メインルーチン内でチェックしていることにより、それに対応して自動的に削除行われる。
@@ -168,15 +168,15 @@ Partial Public Class frmMain
                         tvnc(jj).Remove()
                     Next
                 Next
-            ElseIf isFirst = 1 Then
+            ElseIf iNodeLevel = 1 Then
                 iNodeBuf = -1
                 For Each tv2child In pv_TvnSelectedNode.Nodes  '月まで削除
                     iNodeBuf += 1
                     sDelNode = tv2child.FullPath
 
-                    sSizen = GetNodeItem(sDelNode, 2).Substring(0, 7)
+                    sDaimonNo = GetNodeItem(sDelNode, 2).Substring(0, 7)
                     sSetName = GetNodeItem(sDelNode, 1)
-                    sResult = Del_TestLogIndex(sName, sSizen, sSetName, sOtherInfo)
+                    sResult = Del_TestLogIndex(sDate, sDaimonNo, sSetName, sErrMsg)
                     If sResult <> "" Then
                         MsgBox("履歴の削除に失敗しました。", MsgBoxStyle.Exclamation, "エラー")
                         Exit Sub
@@ -189,10 +189,10 @@ Partial Public Class frmMain
                 For ii = 0 To iNodeBuf
                     tvnc(ii).Remove()
                 Next
-            ElseIf isFirst = 2 Then
-                sSizen = GetNodeItem(sDelNode, 2).Substring(0, 7)
+            ElseIf iNodeLevel = 2 Then
+                sDaimonNo = GetNodeItem(sDelNode, 2).Substring(0, 7)
                 sSetName = GetNodeItem(sDelNode, 1)
-                sResult = Del_TestLogIndex(sName, sSizen, sSetName, sOtherInfo)
+                sResult = Del_TestLogIndex(sDate, sDaimonNo, sSetName, sErrMsg)
                 If sResult <> "" Then
                     MsgBox("履歴の削除に失敗しました。", MsgBoxStyle.Exclamation, "エラー")
                     Exit Sub
@@ -201,7 +201,7 @@ Partial Public Class frmMain
             End If
             ' Item and set deletes only need empty set and date nodes tidied. A date-level delete
             ' leaves empty set nodes behind, so the whole tree is rebuilt.
-            If isFirst <> 0 Then
+            If iNodeLevel <> 0 Then
                 Call TreeViewReset()    '項目があれば親ノードは削除しない。
             Else
                 SetHistoryTree()
@@ -217,12 +217,12 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub conMenuTrVw_NameChg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles conMenuTrVw_NameChg.Click
-        Dim isFirst As Integer
+        Dim iNodeLevel As Integer
 
         Try
-            isFirst = GetNodeLevel(pv_sTvFullPath)
+            iNodeLevel = GetNodeLevel(pv_sTvFullPath)
             ' Only set-name nodes (level 1) can be renamed. Date and item nodes are ignored.
-            If isFirst = 1 Then
+            If iNodeLevel = 1 Then
                 pv_TvnSelectedNode.BeginEdit()
             End If
         Catch
@@ -241,10 +241,10 @@ Partial Public Class frmMain
                 ' The source is recorded in pv_sWhichDragFrom. The payload "0" carries no node
                 ' data.
                 pv_sWhichDragFrom = "History"
-                pv_sDropDownRow = "0"
+                pv_sMouseDownRow = "0"
                 ' Any left-button move with a node selected starts a drag. DoDragDrop blocks until
                 ' the drop completes or is cancelled.
-                Me.dgResult.DoDragDrop(pv_sDropDownRow, DragDropEffects.Copy)
+                Me.dgResult.DoDragDrop(pv_sMouseDownRow, DragDropEffects.Copy)
             End If
         Catch
             MessageBox.Show("frmMain:tvHistory_MouseMove：" & VB.Err.Number & ControlChars.CrLf & VB.Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -236,26 +236,26 @@ Partial Public Class frmMain
                 Exit Try
             End If
             ht = CType(sender, DataGrid).HitTest(e.X, e.Y)
-            pv_sDropDownRow = ht.Row
-            pv_sDropDownCol = ht.Column
+            pv_sMouseDownRow = ht.Row
+            pv_sMouseDownCol = ht.Column
             sel_R = dgResult.CurrentCell.RowNumber
             ROUNDandN = Me.GetRecordsCount(dgResult)
-            If CInt(pv_sDropDownRow) <> -1 Then
+            If CInt(pv_sMouseDownRow) <> -1 Then
                 ' Column 4 holds the year passed to IsDataSetup. 0 stands for "no row".
-                nendo = CInt(dgResult(CInt(pv_sDropDownRow), 4))
+                nendo = CInt(dgResult(CInt(pv_sMouseDownRow), 4))
             Else
                 nendo = 0
             End If
             Select Case e.Button
                 Case MouseButtons.Right
                     bMulti = False
-                    If CInt(pv_sDropDownRow) = -1 Then
+                    If CInt(pv_sMouseDownRow) = -1 Then
                         bSetup = False
                     Else
                         ' On a right-click on the row header, Shift, Ctrl or an existing
                         ' multi-selection switch the menu to bulk check on/off only. Otherwise the
                         ' other selections are cleared first.
-                        If CInt(pv_sDropDownCol) = -1 Then
+                        If CInt(pv_sMouseDownCol) = -1 Then
                             'ヘッダーをクリックした場合
                             If My.Computer.Keyboard.ShiftKeyDown OrElse My.Computer.Keyboard.CtrlKeyDown Then
                                 '一括で押された場合の処理
@@ -264,7 +264,7 @@ Partial Public Class frmMain
                                 '一括選択の場合で押された場合の処理
                                 bMulti = True
                             Else
-                                UnselectedResult(CInt(pv_sDropDownRow))
+                                UnselectedResult(CInt(pv_sMouseDownRow))
                             End If
                         End If
 
@@ -274,7 +274,7 @@ Partial Public Class frmMain
                             bSetup = True
                         End If
                         ' Makes the clicked row current before the menu opens.
-                        dgResult.CurrentRowIndex = CInt(pv_sDropDownRow)
+                        dgResult.CurrentRowIndex = CInt(pv_sMouseDownRow)
                     End If
                     If bMulti Then
                         conMenuResult_TrayIn.Visible = False
@@ -312,8 +312,8 @@ Partial Public Class frmMain
                         If nendo = 2000 Then '２０００年度なら
                             conMenuResult_Text.Enabled = False
                         Else
-                            If CInt(pv_sDropDownRow) <> -1 Then
-                                If GetStringFromDataGrid(dgResult, pv_sDropDownRow, 2) <> pv_sHensyu_Exist Then
+                            If CInt(pv_sMouseDownRow) <> -1 Then
+                                If GetStringFromDataGrid(dgResult, pv_sMouseDownRow, 2) <> pv_sHensyu_Exist Then
                                     '編集なし
                                     conMenuResult_Text.Enabled = False
                                 End If
@@ -322,26 +322,26 @@ Partial Public Class frmMain
 
                         ' Rows whose column 2 does not equal pv_sHensyu_Exist also lose both
                         ' word-processor items.
-                        If CInt(pv_sDropDownRow) <> -1 Then
-                            If GetStringFromDataGrid(dgResult, pv_sDropDownRow, 2) <> pv_sHensyu_Exist Then
+                        If CInt(pv_sMouseDownRow) <> -1 Then
+                            If GetStringFromDataGrid(dgResult, pv_sMouseDownRow, 2) <> pv_sHensyu_Exist Then
                                 conMenuResult_WpTan.Enabled = False
                                 conMenuResult_WpAll.Enabled = False
                             End If
                         End If
                     End If
                 Case MouseButtons.Left
-                    If CInt(pv_sDropDownRow) = -1 Then
+                    If CInt(pv_sMouseDownRow) = -1 Then
                         Exit Try
                     End If
                     ' Only a press on a data column arms a drag. Column 0 is the check box,
                     ' handled in MouseUp. The row header (-1) never arms one.
-                    If CInt(pv_sDropDownCol) > 0 Then
+                    If CInt(pv_sMouseDownCol) > 0 Then
                         pv_bAllowDragDrop = True
                         ' Unselects the previously current row so only the pressed row is selected
                         ' while dragging.
-                        If sel_R <> CInt(pv_sDropDownRow) Then
+                        If sel_R <> CInt(pv_sMouseDownRow) Then
                             dgResult.UnSelect(sel_R)
-                            dgResult.CurrentRowIndex = CInt(pv_sDropDownRow)
+                            dgResult.CurrentRowIndex = CInt(pv_sMouseDownRow)
                         End If
                     End If
             End Select
@@ -372,7 +372,7 @@ Partial Public Class frmMain
             End If
             ' The check box toggles only when the button is released on the same row it was
             ' pressed on.
-            If Y <> pv_sDropDownRow Then
+            If Y <> pv_sMouseDownRow Then
                 Exit Try
             End If
             nendo = CInt(dgResult(Y, 4))
@@ -399,9 +399,9 @@ Partial Public Class frmMain
             End If
             ' The first move after an armed press starts the drag. The payload is the row index as
             ' text, which dgWel_DragEnter accepts. DoDragDrop returns only after the drop ends.
-            If pv_bAllowDragDrop = True And CInt(pv_sDropDownRow) >= 0 Then
+            If pv_bAllowDragDrop = True And CInt(pv_sMouseDownRow) >= 0 Then
                 pv_sWhichDragFrom = "Result"
-                dgResult.DoDragDrop(pv_sDropDownRow, DragDropEffects.Copy)
+                dgResult.DoDragDrop(pv_sMouseDownRow, DragDropEffects.Copy)
             End If
             ' Cleared after every move, so a single press starts at most one drag.
             pv_bAllowDragDrop = False
@@ -440,19 +440,19 @@ Partial Public Class frmMain
 
         Try
             ' pv_sWhichDragFrom tells which grid started the drag. The payload row and
-            ' pv_sDropDownRow are the same row set in dgResult_MouseDown.
+            ' pv_sMouseDownRow are the same row set in dgResult_MouseDown.
             If pv_sWhichDragFrom = "Result" Then
                 R = CInt(e.Data.GetData(DataFormats.Text))
                 ' Checks run in this order: year set up, row edited, word-processor file present,
                 ' then not already in the tray.
-                If (CDbl(pv_sDropDownRow) >= 0) Then
-                    nendo = CInt(dgResult(CInt(pv_sDropDownRow), 4))
+                If (CDbl(pv_sMouseDownRow) >= 0) Then
+                    nendo = CInt(dgResult(CInt(pv_sMouseDownRow), 4))
                     If Not IsDataSetup(nendo) Then
                         MsgBox("セットアップされていない年度のデータはトレイに入れることはできません。", MsgBoxStyle.Exclamation, "エラー")
                         Exit Try
                     End If
                 End If
-                If GetStringFromDataGrid(dgResult, pv_sDropDownRow, 2) <> pv_sHensyu_Exist Then
+                If GetStringFromDataGrid(dgResult, pv_sMouseDownRow, 2) <> pv_sHensyu_Exist Then
                     '編集なしの時
                     MessageBox.Show("編集なしの問題はテストトレイに入れられません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Try
@@ -492,7 +492,7 @@ Partial Public Class frmMain
             End If
             ' Only a double-click whose press landed on a row's header adds it to the tray.
             ' Double-clicks on cells or outside rows do nothing.
-            If CInt(pv_sDropDownRow) = -1 Or CInt(pv_sDropDownCol) > -1 Then
+            If CInt(pv_sMouseDownRow) = -1 Or CInt(pv_sMouseDownCol) > -1 Then
                 System.Windows.Forms.Application.DoEvents()
                 Exit Try
             End If

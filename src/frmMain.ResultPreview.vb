@@ -351,10 +351,10 @@ Partial Public Class frmMain
             End If
 
             '2019.02.27 Col変更のため修正
-            Const iColumnDaimonID As Integer = 21
+            Const iColumnMemo As Integer = 21
             ' Any column to the right of 21 sends the current cell back to column 0 of the same
             ' row.
-            If iColumnDaimonID < dgResult.CurrentCell.ColumnNumber Then
+            If iColumnMemo < dgResult.CurrentCell.ColumnNumber Then
                 dgResult.CurrentCell = New DataGridCell(dgResult.CurrentCell.RowNumber, 0)
             End If
 

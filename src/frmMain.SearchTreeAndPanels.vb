@@ -643,8 +643,8 @@ Partial Public Class frmMain
 	Private Sub lboxJKDaibunrui_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lboxJKDaibunrui.SelectedIndexChanged
 		
 		Dim di As Integer
-		Dim Word1 As String
-		Dim Word2 As String
+		Dim sSql1 As String
+		Dim sSql2 As String
 		
 		'リストから要素が複数選択されているかをチェック
 		Select Case lboxJKDaibunrui.SelectedIndices.Count
@@ -666,40 +666,40 @@ Partial Public Class frmMain
 		
 		
 		'選択された大分類の大分類コードを取得
-		Word1 = ""
-		Word1 = Word1 & "SELECT "
+		sSql1 = ""
+		sSql1 = sSql1 & "SELECT "
 
-		Word1 = Word1 & "DaiBunruiCode "
+		sSql1 = sSql1 & "DaiBunruiCode "
 
-		Word1 = Word1 & "FROM "
-		Word1 = Word1 & "BunruiIndex "
+		sSql1 = sSql1 & "FROM "
+		sSql1 = sSql1 & "BunruiIndex "
 		' Single quotes in the selected name are doubled, so a name containing an apostrophe still
 		' forms a valid SQL literal.
-		Word1 = Word1 & "WHERE BunruiName2 = '" & Replace(CStr(lboxJKDaibunrui.SelectedItem), "'", "''") & "'"
+		sSql1 = sSql1 & "WHERE BunruiName2 = '" & Replace(CStr(lboxJKDaibunrui.SelectedItem), "'", "''") & "'"
 		
 		' Expects at least one row for the selected name. If several rows share the name, the
 		' first row's code decides the middle list.
-		di = CInt(GetDataTable(Word1).Rows(0).Item(0))
+		di = CInt(GetDataTable(sSql1).Rows(0).Item(0))
 		
 		'プルダウン設定（中分類）
-		Word2 = ""
-		Word2 = Word2 & "SELECT "
+		sSql2 = ""
+		sSql2 = sSql2 & "SELECT "
 		
-		Word2 = Word2 & "BunruiName2 "
+		sSql2 = sSql2 & "BunruiName2 "
 		
-		Word2 = Word2 & "FROM "
-		Word2 = Word2 & "BunruiIndex "
+		sSql2 = sSql2 & "FROM "
+		sSql2 = sSql2 & "BunruiIndex "
 		
-		Word2 = Word2 & "WHERE "
-		Word2 = Word2 & "Lebel=2 "
+		sSql2 = sSql2 & "WHERE "
+		sSql2 = sSql2 & "Lebel=2 "
 		' Middle-level entries are the Lebel=2 rows under the chosen code. The code is an Integer,
 		' so it is appended without quotes.
-		Word2 = Word2 & "AND DaiBunruiCode = " & di
+		sSql2 = sSql2 & "AND DaiBunruiCode = " & di
 		
-		Word2 = Word2 & " ORDER BY "
-		Word2 = Word2 & "BunruiCode"
+		sSql2 = sSql2 & " ORDER BY "
+		sSql2 = sSql2 & "BunruiCode"
 
-		Call SetCmbWord(Word2, lboxJKCyubunrui)
+		Call SetCmbWord(sSql2, lboxJKCyubunrui)
 		
 	End Sub
 	
@@ -707,8 +707,8 @@ Partial Public Class frmMain
 	Private Sub lboxJKCyubunrui_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lboxJKCyubunrui.SelectedIndexChanged
 		
 		Dim ci As Integer
-		Dim Word1 As String
-		Dim Word2 As String
+		Dim sSql1 As String
+		Dim sSql2 As String
 		
 		'リストから要素が複数選択されているかをチェック
 		Select Case lboxJKCyubunrui.SelectedIndices.Count
@@ -725,36 +725,36 @@ Partial Public Class frmMain
 		End Select
 		
 		'選択された中分類の中分類コードを取得
-		Word1 = ""
-		Word1 = Word1 & "SELECT "
+		sSql1 = ""
+		sSql1 = sSql1 & "SELECT "
 		
-		Word1 = Word1 & "ChuBunruiCode "
+		sSql1 = sSql1 & "ChuBunruiCode "
 
-		Word1 = Word1 & "FROM "
-		Word1 = Word1 & "BunruiIndex "
-		Word1 = Word1 & "WHERE BunruiName2 = '" & Replace(CStr(lboxJKCyubunrui.SelectedItem), "'", "''") & "'"
+		sSql1 = sSql1 & "FROM "
+		sSql1 = sSql1 & "BunruiIndex "
+		sSql1 = sSql1 & "WHERE BunruiName2 = '" & Replace(CStr(lboxJKCyubunrui.SelectedItem), "'", "''") & "'"
 		
-		ci = CInt(GetDataTable(Word1).Rows(0).Item(0))
+		ci = CInt(GetDataTable(sSql1).Rows(0).Item(0))
 		
 		'プルダウン設定（小分類）
-		Word2 = ""
-		Word2 = Word2 & "SELECT "
+		sSql2 = ""
+		sSql2 = sSql2 & "SELECT "
 		
-		Word2 = Word2 & "BunruiName2 "
+		sSql2 = sSql2 & "BunruiName2 "
 		
-		Word2 = Word2 & "FROM "
-		Word2 = Word2 & "BunruiIndex "
+		sSql2 = sSql2 & "FROM "
+		sSql2 = sSql2 & "BunruiIndex "
 		
-		Word2 = Word2 & "WHERE "
-		Word2 = Word2 & "Lebel=1 "
+		sSql2 = sSql2 & "WHERE "
+		sSql2 = sSql2 & "Lebel=1 "
 		' Lowest-level entries are the Lebel=1 rows under the chosen middle code, ordered by
 		' BunruiCode.
-		Word2 = Word2 & "AND ChuBunruiCode = " & ci
+		sSql2 = sSql2 & "AND ChuBunruiCode = " & ci
 
-		Word2 = Word2 & " ORDER BY "
-		Word2 = Word2 & "BunruiCode"
+		sSql2 = sSql2 & " ORDER BY "
+		sSql2 = sSql2 & "BunruiCode"
 
-		Call SetCmbWord(Word2, lboxJKSyoubunrui)
+		Call SetCmbWord(sSql2, lboxJKSyoubunrui)
 		
 	End Sub
 	

@@ -78,8 +78,8 @@ Partial Public Class frmMain
 #Region " クラス変数(PRIVATE)"
 	Private pv_sNowJK As String
 	Private pv_iPreviewWidth As Integer
-    Private pv_sDropDownRow As String
-	Private pv_sDropDownCol As String
+    Private pv_sMouseDownRow As String
+	Private pv_sMouseDownCol As String
 
 	Private pv_sWhichDragFrom As String '//ウェルどこから？
 	''' <summary>

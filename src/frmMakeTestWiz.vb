@@ -709,10 +709,10 @@ Public Class frmMakeTestWiz
 
             ' The preview is a .BMP with the template's base name, stored in sInitTempDir itself.
             ' If that file does not exist, the custom-setting image is used.
-            sFileName = strctMySubject.sInitTempDir & IsAppendSeparator(strctMySubject.sInitTempDir) & System.IO.Path.GetFileNameWithoutExtension(sTempFileName) & ".BMP"
+            sFileName = strctMySubject.sInitTempDir & GetSeparator(strctMySubject.sInitTempDir) & System.IO.Path.GetFileNameWithoutExtension(sTempFileName) & ".BMP"
 
             If System.IO.File.Exists(sFileName) = False Then
-                sFileName = strctMySubject.sInitTempDir & IsAppendSeparator(strctMySubject.sInitTempDir) & pv_csLayout_ETC
+                sFileName = strctMySubject.sInitTempDir & GetSeparator(strctMySubject.sInitTempDir) & pv_csLayout_ETC
             End If
 
             ' Read through the managed file API, which takes the "\" path; GDI+ off Windows does not.

@@ -45,7 +45,7 @@ Partial Module mdlCommon
                 Exit Function
         End Select
         If sDir = "" Then Exit Function
-        Dim sYeadDir As String = sDir + IsAppendSeparator(sDir)
+        Dim sYeadDir As String = sDir + GetSeparator(sDir)
         Dim cntTxtDir, cntPdfDir, cntWordDir, cntIchitaroDir, cntVoiceDir As Integer
         Dim sRtnTXT(), sRtnPDF(), sRtnWORD(), sRtnICHITARO(), sRtnVoice() As String
         Try
@@ -136,7 +136,7 @@ Partial Module mdlCommon
                 Exit Function
         End Select
         If sDir = "" Then Exit Function
-        Dim sYeadDir As String = sDir + IsAppendSeparator(sDir)
+        Dim sYeadDir As String = sDir + GetSeparator(sDir)
         Dim cntTxtDir, cntPdfDir, cntWordDir, cntIchitaroDir As Integer
         Dim sRtnTXT(), sRtnPDF(), sRtnWORD(), sRtnICHITARO() As String
         Try

@@ -472,7 +472,7 @@ Partial Friend Module mdlCommon
         Try
 
             '最新バージョンのファイルが存在するかどうか
-            sDataDir = IsAppendSeparator(strctMySubject.sDatabaseDir)
+            sDataDir = GetSeparator(strctMySubject.sDatabaseDir)
 
             ' The version is formatted with "_v###", so 12 gives "_v12" and 3 gives "_v3". The
             ' name becomes, for example, "UpdateLog_v12.mdb".

@@ -134,7 +134,7 @@ Partial Module mdlCommon
         Dim iMaxTestID As Integer       'テストID履歴最大
         Dim iRecOldTestID As Integer    '旧テストID履歴
         Dim sRtnVal As String           '戻り用
-        Dim fSyutaimonji As Boolean     '科目異なり処理用
+        Dim bOtherSubject As Boolean     '科目異なり処理用
         Dim INPORT_YEAR As Integer      '読み込みデータのフォーマット
         Dim iMaxTestKey As Integer      'テストキー履歴最大
 
@@ -143,7 +143,7 @@ Partial Module mdlCommon
         Dim srReader = Nothing
         Try
             sBuffer = ""
-            fSyutaimonji = False
+            bOtherSubject = False
             '検索ファイルOPEN
             Try
                 srReader = New StreamReader(sCSVFileName, System.Text.Encoding.Default)
@@ -209,7 +209,7 @@ Partial Module mdlCommon
                         Return sRtnVal
                     End If
                 Else
-                    fSyutaimonji = True
+                    bOtherSubject = True
                 End If
                 sInBuff = srReader.readline
 
@@ -217,7 +217,7 @@ Partial Module mdlCommon
             'ファイルのクローズ
             srReader.close()
             '科目異なり処理
-            If fSyutaimonji Then
+            If bOtherSubject Then
                 ' Matching rows have still been inserted. This message only reports that some rows
                 ' were skipped.
                 sBuffer = "科目が異なる履歴データです。"

@@ -39,7 +39,7 @@ Partial Module mdlCommon
                         System.IO.File.WriteAllLines(sTempFile, pv_sSetValueHKLM, System.Text.Encoding.GetEncoding("Shift_JIS"))
 
                         With ps
-                            .StartInfo.FileName = strctMySubject.sInitInstallDir & IsAppendSeparator(strctMySubject.sInitInstallDir) & REG_TOOL
+                            .StartInfo.FileName = strctMySubject.sInitInstallDir & GetSeparator(strctMySubject.sInitInstallDir) & REG_TOOL
                             ' The path is quoted so a temp path with spaces reaches the tool as
                             ' one argument.
                             .StartInfo.Arguments = "" & Chr(34) & sTempFile & Chr(34)

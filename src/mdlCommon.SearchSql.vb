@@ -349,11 +349,11 @@ Partial Module mdlCommon
 
         Dim iShow As Integer
 
-        Const EVNOLIO_REPORT2_YEAR = 2030
+        Const FILEID_YEAR_BASE = 2030
 
         ' For example, iYear 2012 gives iShow 18, which is compared with characters 5 and 6 of
         ' FileID.
-        iShow = EVNOLIO_REPORT2_YEAR - CInt(iYear)
+        iShow = FILEID_YEAR_BASE - CInt(iYear)
 
         ' Every MakeJoken* call ANDs onto the current WHERE and rebuilds the SQL, so filters
         ' accumulate until InitSQL resets them.

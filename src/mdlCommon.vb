@@ -258,7 +258,7 @@ Partial Module mdlCommon
     ''' <param name="sDir">対象文字列</param>
     ''' <returns>付加文字列</returns>
     ''' <remarks></remarks>
-    Public Function IsAppendSeparator(ByRef sDir As String) As String
+    Public Function GetSeparator(ByRef sDir As String) As String
         Dim sSeparator As String
         sSeparator = ""
         ' An empty path gets no separator, so the result is never just "\". "C:\Data" gives "\"

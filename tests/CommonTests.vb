@@ -1,8 +1,8 @@
 Public Class CommonTests
     <Fact>
     Public Sub AppendSeparatorOnlyWhenMissing()
-        Assert.Equal("\", mdlCommon.IsAppendSeparator("/data/2012"))
-        Assert.Equal("", mdlCommon.IsAppendSeparator("/data/2012\"))
-        Assert.Equal("", mdlCommon.IsAppendSeparator(""))
+        Assert.Equal("\", mdlCommon.GetSeparator("/data/2012"))
+        Assert.Equal("", mdlCommon.GetSeparator("/data/2012\"))
+        Assert.Equal("", mdlCommon.GetSeparator(""))
     End Sub
 End Class
