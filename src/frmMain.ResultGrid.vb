@@ -225,7 +225,6 @@ Partial Public Class frmMain
     Private Sub dgResult_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgResult.MouseDown
         Dim bSetup As Boolean
         Dim sel_R As Integer
-        Dim ROUNDandN As Integer
         Dim nendo As Integer
         Dim ht As DataGrid.HitTestInfo
         Dim bMulti As Boolean
@@ -239,7 +238,6 @@ Partial Public Class frmMain
             pv_sMouseDownRow = ht.Row
             pv_sMouseDownCol = ht.Column
             sel_R = dgResult.CurrentCell.RowNumber
-            ROUNDandN = Me.GetRecordsCount(dgResult)
             If CInt(pv_sMouseDownRow) <> -1 Then
                 ' Column 4 holds the year passed to IsDataSetup. 0 stands for "no row".
                 nendo = CInt(dgResult(CInt(pv_sMouseDownRow), 4))
