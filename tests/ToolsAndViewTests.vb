@@ -90,8 +90,10 @@ Public Class ToolsAndViewTests
         TestData.AddQuestions(IO.Path.Combine(sDir, "IndexTbl_P.mdb"))
         TestData.SelectYears(2011, 2012)
         strctMySubject.sZenbunKensakuPreView = "normal" : strctMySubject.sUserLevel = "" : strctMySubject.sInitWpApp = "Word"
-        ' No start-up dialog (years unreachable, registration reminder, year dialog) may open.
+        ' No start-up dialog (years unreachable, registration reminder, year dialog, the wait for
+        ' a data folder on the source's drive left by another test) may open.
         strctMySubject.bEnableRegDialog = False : strctMySubject.bEnableNendoDialog = False : pb_bRefNone2012 = False : pb_bRefNone2011 = False
+        strctMySubject.sSourceDir = ""
         Using f As New frmMain
             Assert.Empty(AnswerBoxes(Sub()
                                          f.Show()
