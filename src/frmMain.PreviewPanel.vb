@@ -366,7 +366,7 @@ Partial Public Class frmMain
             dtMainDetail = CType(dgWel.DataSource, DataSet).Tables(dgWel.DataMember)
             Select Case pv_iActiveGrid
                 Case 0
-                    dtMainIndex.Rows(iRow)(20) = sTargetStr
+                    dgResult.Item(iRow, 21) = sTargetStr
                     For i = 0 To dtMainDetail.Rows.Count - 1
                         If dtMainDetail.Rows(i)(22) = sDaimonID Then
                             dtMainDetail.Rows(i)(21) = sTargetStr

@@ -28,9 +28,9 @@ Partial Public Class frmMain
             dgResult.Enabled = False
 
             For iRow = 0 To iRowCount - 1
-                ' Grid row i is read as table row i, so this assumes the grid view is not sorted
-                ' or filtered.
-                iCurTableIndex = dgResult.Item(iRow, 4)
+                ' The year is read from the same table row that is written, whatever order the grid
+                ' shows.
+                iCurTableIndex = tmptbl.Rows(iRow).Item(pb_sMappingNameTbl1(4))
                 'データの設定された列だけ有効にする。
                 If True = IsDataSetup(iCurTableIndex) Then
                     ' Rows whose check value already matches are skipped, so only changed rows are
@@ -48,6 +48,8 @@ Partial Public Class frmMain
             EnabledFormControl(True)
         Catch ex As System.Exception
             Me.Cursor = Cursors.Default
+            dgResult.Enabled = True
+            EnabledFormControl(True)
             MessageBox.Show("(btnAllChecked_Click)エラー番号：" & CStr(Err.Number) & vbCrLf & Err.Description, "エラー")
         End Try
     End Sub

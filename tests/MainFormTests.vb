@@ -185,6 +185,26 @@ Public Class MainFormTests
         Dim cols() As String = lines(1).Split(","c)
         Assert.Equal(21, cols.Length)
         Assert.Equal({"""2012""", """2/25""", """1""", """"""}, {cols(2), cols(7), cols(8), cols(20)})
+
+        ' Sorted by year, only the rows of a year with data are checked.
+        strctMySubject.sDataDir(11) = ""
+        Sorted("年度")
+        Press("btnAllChecked_Click")
+        Assert.All(dt.Rows.Cast(Of DataRow)(), Sub(r) Assert.Equal(CInt(r("年度")) = 2012, CBool(r("ﾁｪｯｸ"))))
+
+        ' Nothing found at start: the error is shown and the window stays usable.
+        TestData.SelectYears()
+        OpenMainWindow()
+        Dim texts As New List(Of String)
+        AnswerBoxes(Sub() Press("btnAllChecked_Click"), DialogResult.OK, texts)
+        Assert.Single(texts)
+        Assert.True(Ctl("btnGo").Enabled)
+        Assert.True(Ctl("MenuFile").Enabled)
+    End Sub
+
+    ' Sorts the result grid's view by a column, as a click on its header does.
+    Private Sub Sorted(ByVal sColumn As String)
+        CType(CType(Grid().BindingContext(Grid().DataSource, Grid().DataMember), CurrencyManager).List, DataView).Sort = sColumn
     End Sub
 
     ' The preview of the current row, highlighted free word, and memo/notes/text saved
@@ -237,6 +257,17 @@ Public Class MainFormTests
         Ctl("rtxtKaniHyouji").Text = "書き換えた本文"
         Press("rtxtKaniHyouji_LostFocus")
         Assert.Equal("書き換えた本文", Scalar("IndexTbl_P_Master.mdb", "SELECT ExamText FROM MainIndex WHERE DaimonNo='N001P01'"))
+
+        ' In a sorted result the memo goes to the row that was edited.
+        Press("btnClearJoken_Click")
+        Sorted("問題ｺｰﾄﾞ DESC")
+        Grid().CurrentCell = New DataGridCell(0, 0)
+        Run("grdResultActive")
+        Ctl("txtMemo").Text = "並べ替え後"
+        Press("txtMemo_LostFocus")
+        Assert.Equal("N003P01", Grid().Item(0, 22))
+        Assert.Equal("並べ替え後", Grid().Item(0, 21))
+        Assert.Equal("並べ替え後", Scalar("IndexTbl_P.mdb", "SELECT MainMemo FROM MainIndex WHERE DaimonNo='N003P01'"))
     End Sub
 
 End Class
